@@ -308,16 +308,16 @@ Imports System.Collections.Specialized
         Try
             ' Any failure clears the collection, so a caller never sees a half-built
             ' configuration.
-            If Not ValidateAndLoad(thisConfig, m_globalConfigFilePath & "\" & ConfigFileName) Then
+            If Not ValidateAndLoad(thisConfig, Path.Combine(m_globalConfigFilePath, ConfigFileName)) Then
                 thisConfig.Clear()
                 Return False
             End If
 
             ' The machine file is optional; when present it must validate, or the whole build
             ' fails.
-            If File.Exists(m_machineConfigFilePath & "\" & ConfigFileName) Then
+            If File.Exists(Path.Combine(m_machineConfigFilePath, ConfigFileName)) Then
                 Dim machineConfig As New NameValueCollection
-                If ValidateAndLoad(machineConfig, m_machineConfigFilePath & "\" & ConfigFileName) Then
+                If ValidateAndLoad(machineConfig, Path.Combine(m_machineConfigFilePath, ConfigFileName)) Then
                     ' Machine values replace global values with the same key; keys only in the
                     ' global file stay.
                     Merge(thisConfig, machineConfig)
@@ -372,7 +372,7 @@ Imports System.Collections.Specialized
             cnfgStream = XmlReader.Create(sr, settings)
 
             ' Load the XmlDocument with the validating reader
-            xmlConfigDoc.DataSet.ReadXmlSchema(m_configXSDFilePath & "\configuration.xsd")
+            xmlConfigDoc.DataSet.ReadXmlSchema(Path.Combine(m_configXSDFilePath, "configuration.xsd"))
             xmlConfigDoc.Load(cnfgStream)
 
             ' Set up validation event handler
