@@ -184,11 +184,11 @@ Public Class frmSettings
         Me.Hide()
     End Sub
 
-    Private Sub btnResetLastUploadTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnResetLastUploadTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetLastUploadTime.Click
         txtLastUploadTime.Text = "1/1/1970 00:00:00"
     End Sub
 
-    Private Sub txtMaxTransferAmount_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtMaxTransferAmount_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMaxTransferAmount.TextChanged
         Dim testString As String
         Dim testChar As Char
         Dim stringi As Integer
@@ -213,15 +213,15 @@ Public Class frmSettings
 
     End Sub
 
-    Private Sub btnResetLastDownloadTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnResetLastDownloadTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetLastDownloadTime.Click
         txtLastDownloadTime.Text = "1/1/1970 00:00:00"
     End Sub
 
-    Private Sub rbLists_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rbLists_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbLists.CheckedChanged
         SetListsOrReg()
     End Sub
 
-    Private Sub rbPeople_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rbPeople_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbPeople.CheckedChanged
         SetListsOrReg()
     End Sub
 
