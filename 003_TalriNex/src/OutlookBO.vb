@@ -487,7 +487,7 @@ Public Class OutlookBO
                             ' run. The folder was emptied at the start, so each file gets one
                             ' header line.
                             If Not _list_file_streams.Contains(thisCat) Then
-                                dest_file_name = TEXT_FILE_FOLDER & "\" & thisCat & ".txt"
+                                dest_file_name = Path.Combine(TEXT_FILE_FOLDER, thisCat & ".txt")
                                 ' The file name comes from FixCat and can be "". Two categories
                                 ' that clean to the same text share one file and one writer.
                                 _list_file_streams(thisCat) = New StreamWriter(dest_file_name, True)
