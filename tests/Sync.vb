@@ -51,7 +51,7 @@ Friend Class Sync
         Dim ds As New DataSet
         If File.Exists(DataFile) Then ds.ReadXml(DataFile)
         If Not ds.Tables.Contains(table) Then Return {}
-        Return ds.Tables(table).Select("", "EntryID")
+        Return ds.Tables(table).Select("", If(ds.Tables(table).Columns.Contains("EntryID"), "EntryID", ""))
     End Function
 
     ''' <summary>The Outlook stand-in's file.</summary>

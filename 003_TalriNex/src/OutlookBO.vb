@@ -396,6 +396,71 @@ Public Class OutlookBO
         End Try
     End Function
 
+    ''' <summary>
+    ''' Creates a contact in the default Contacts folder with the given field values (Categories
+    ''' among them) and returns its new entry ID, or "" when it fails.
+    ''' </summary>
+    Public Function CreateContact(ByVal values As Collections.Specialized.NameValueCollection) As String
+        Dim oContact As Outlook.ContactItem
+        Try
+            oContact = _oNS.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderContacts).Items.Add(Outlook.OlItemType.olContactItem)
+            SetContactValues(oContact, values)
+            CreateContact = oContact.EntryID
+        Catch ex As Exception
+            ErrorMessage = "CreateContact: " & ex.Message
+            CreateContact = ""
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Writes the given field values into the contact and saves it, which also marks it changed.
+    ''' </summary>
+    Public Function UpdateContact(ByVal entryID As String, ByVal values As Collections.Specialized.NameValueCollection) As Boolean
+        Dim oContact As Outlook.ContactItem
+        Try
+            oContact = FindContact(entryID)
+            If oContact Is Nothing Then
+                Return False
+            End If
+            SetContactValues(oContact, values)
+            UpdateContact = True
+        Catch ex As Exception
+            ErrorMessage = "UpdateContact: " & ex.Message
+            UpdateContact = False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Reads the contact's field choices and Categories into values, and its last change time.
+    ''' </summary>
+    Public Function LoadContact(ByVal entryID As String, ByRef values As Collections.Specialized.NameValueCollection, ByRef lastModificationTime As Date) As Boolean
+        Dim oContact As Outlook.ContactItem
+        Dim val As Object
+        Try
+            oContact = FindContact(entryID)
+            If oContact Is Nothing Then
+                Return False
+            End If
+            For Each fld_nm As String In FieldChoices()
+                val = oContact.ItemProperties.Item(fld_nm).Value
+                values(fld_nm) = IIf(val Is Nothing, "", val)
+            Next
+            values("Categories") = oContact.Categories & ""
+            lastModificationTime = oContact.LastModificationTime
+            LoadContact = True
+        Catch ex As Exception
+            ErrorMessage = "LoadContact: " & ex.Message
+            LoadContact = False
+        End Try
+    End Function
+
+    Private Sub SetContactValues(ByVal oContact As Outlook.ContactItem, ByVal values As Collections.Specialized.NameValueCollection)
+        For Each fld_nm As String In values.AllKeys
+            oContact.ItemProperties.Item(fld_nm).Value = values(fld_nm)
+        Next
+        oContact.Save()
+    End Sub
+
     Private Function FindContact(ByVal entryID As String) As Outlook.ContactItem
         Try
             ' An entry ID that does not resolve to a contact throws, which sets ErrorMessage and

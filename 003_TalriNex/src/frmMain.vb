@@ -736,11 +736,118 @@ Public Class frmMain
 
         End Try
     End Function
+    ''' <summary>
+    ''' Creates each new contact in Outlook and records its address and new entry ID as consumed.
+    ''' </summary>
     Private Function ConsumeNewContacts(ByVal contactTbl As DataTable, ByVal categoryTbl As DataTable, ByVal consumeDS As DataSet) As Boolean
+        Dim oRow As DataRow
+        Dim sEntryID As String
 
+        Try
+            For Each oRow In contactTbl.Rows
+                sEntryID = _olBO.CreateContact(ServiceValues(oRow, ContactCategories(categoryTbl, "email_address", oRow("Email1Address").ToString)))
+                If sEntryID = "" Then Return False
+
+                Dim newRow As DataRow = consumeDS.Tables("ConsumedContacts").NewRow
+                newRow("email_address") = oRow("Email1Address")
+                newRow("entry_id") = sEntryID
+                consumeDS.Tables("ConsumedContacts").Rows.Add(newRow)
+            Next
+            Return True
+        Catch eh As Exception
+            ErrorMessage = "ConsumeNewContacts: " & eh.Message
+            Return False
+        End Try
     End Function
+    ''' <summary>
+    ''' Takes the service's values for each changed contact that has not changed locally since the
+    ''' last download. When both changed, ConflictResolution decides: "Cyvonia" takes the service's
+    ''' values, "Local" keeps the local ones (saved again, so the next upload sends them), "Nothing"
+    ''' leaves both, and "Ask" lets the user choose. Every contact is recorded as consumed, one
+    ''' that is no longer in Outlook too.
+    ''' </summary>
     Private Function ConsumeChangedContacts(ByVal contactTbl As DataTable, ByVal categoryTbl As DataTable, ByVal consumeDS As DataSet) As Boolean
+        Dim oRow As DataRow
+        Dim sEntryID As String
+        Dim cyvonia_values As NameValueCollection
+        Dim local_values As NameValueCollection
+        Dim local_time As DateTime
+        Dim choice As String
 
+        Try
+            For Each oRow In contactTbl.Rows
+                sEntryID = oRow("EntryID").ToString
+                cyvonia_values = ServiceValues(oRow, ContactCategories(categoryTbl, "entry_id", sEntryID))
+                local_values = New NameValueCollection
+                If _olBO.LoadContact(sEntryID, local_values, local_time) Then
+                    If DateDiff(DateInterval.Second, My.Settings.LastDownloadTime, local_time) <= 0 Then
+                        choice = "Cyvonia"
+                    ElseIf My.Settings.ConflictResolution = "Cyvonia" Or My.Settings.ConflictResolution = "Local" Or My.Settings.ConflictResolution = "Nothing" Then
+                        choice = My.Settings.ConflictResolution
+                    Else
+                        choice = AskConflict(local_values, cyvonia_values)
+                    End If
+                    If choice = "Cyvonia" Then
+                        If Not _olBO.UpdateContact(sEntryID, cyvonia_values) Then Return False
+                    ElseIf choice = "Local" Then
+                        If Not _olBO.UpdateContact(sEntryID, local_values) Then Return False
+                    End If
+                End If
+
+                Dim newRow As DataRow = consumeDS.Tables("ConsumedContacts").NewRow
+                newRow("email_address") = oRow("Email1Address")
+                newRow("entry_id") = sEntryID
+                consumeDS.Tables("ConsumedContacts").Rows.Add(newRow)
+            Next
+            Return True
+        Catch eh As Exception
+            ErrorMessage = "ConsumeChangedContacts: " & eh.Message
+            Return False
+        End Try
+    End Function
+    ''' <summary>
+    ''' Shows the fields whose values differ and returns the version chosen: "Cyvonia", "Local" or
+    ''' "Nothing".
+    ''' </summary>
+    Private Function AskConflict(ByVal localValues As NameValueCollection, ByVal cyvoniaValues As NameValueCollection) As String
+        Dim dlg As New frmConflict
+        For Each sField As String In cyvoniaValues.AllKeys
+            If localValues(sField) <> cyvoniaValues(sField) Then
+                dlg.dgvConflicts.Rows.Add(localValues(sField), sField, cyvoniaValues(sField))
+            End If
+        Next
+        Select Case dlg.ShowDialog()
+            Case DialogResult.Yes
+                Return "Cyvonia"
+            Case DialogResult.No
+                Return "Local"
+            Case Else
+                Return "Nothing"
+        End Select
+    End Function
+    ''' <summary>
+    ''' The service's values of a downloaded contact: every field choice that it carries, and its
+    ''' categories.
+    ''' </summary>
+    Private Function ServiceValues(ByVal oRow As DataRow, ByVal categories As String) As NameValueCollection
+        Dim values As New NameValueCollection
+        For Each sField As String In _olBO.FieldChoices
+            If oRow.Table.Columns.Contains(sField) Then values(sField) = oRow(sField).ToString
+        Next
+        values("Categories") = categories
+        Return values
+    End Function
+    ''' <summary>
+    ''' Joins the categories of one contact, found by the given column, as Outlook keeps them.
+    ''' </summary>
+    Private Function ContactCategories(ByVal categoryTbl As DataTable, ByVal keyColumn As String, ByVal key As String) As String
+        ContactCategories = ""
+        For Each cRow As DataRow In categoryTbl.Rows
+            If cRow(keyColumn).ToString = key Then
+                If ContactCategories <> "" Then ContactCategories &= ", "
+                ContactCategories &= cRow("category").ToString
+            End If
+        Next
     End Function
 
 #End Region

@@ -9,7 +9,7 @@
 '   Delivery, Open, Click, Unsubscribe
 '                  job results: id (unique across the four), entry_id, job_number, roster_ordinal,
 '                  subject, view_doc_url, status, status_description, click_details, event_time,
-'                  and consumed ("true" once TalriNex has journaled it)
+'                  consumed ("true" once TalriNex has journaled it) and the process_error it sent
 Imports System.Data
 Imports System.IO
 Imports System.Xml
@@ -30,7 +30,7 @@ Public Class Service
         Table("ListContacts", "service_key", "list_name")
         For Each name As String In ResultTables
             Table(name, ResultColumns)
-            Table(name, "service_key", "consumed")
+            Table(name, "service_key", "consumed", "process_error")
         Next
     End Sub
 
@@ -131,10 +131,10 @@ Public Class Service
     Public Function GetJobResults(ByVal serviceKey As String, ByVal maxTransferAmount As Integer, ByRef consumedDS As DataSet, _
             ByRef resultDS As DataSet, ByRef totalRecords As Integer) As String
         If serviceKey.Trim = "" Then Return "No service key was given."
-        Dim consumedIds As New List(Of String)
+        Dim consumedIds As New Dictionary(Of String, String)
         If consumedDS IsNot Nothing Then
             For Each r As DataRow In consumedDS.Tables("ConsumedResults").Rows
-                consumedIds.Add(Text(r("id")))
+                consumedIds(Text(r("id"))) = Text(r("process_error"))
             Next
             consumedDS.Tables("ConsumedResults").Rows.Clear()
             consumedDS.AcceptChanges()
@@ -143,7 +143,10 @@ Public Class Service
         Dim left As New List(Of DataRow)
         For Each name As String In ResultTables
             For Each r As DataRow In Rows(name, serviceKey)
-                If consumedIds.Contains(Text(r("id"))) Then r("consumed") = "true"
+                If consumedIds.ContainsKey(Text(r("id"))) Then
+                    r("consumed") = "true"
+                    r("process_error") = consumedIds(Text(r("id")))
+                End If
                 If Text(r("consumed")) <> "true" Then left.Add(r)
             Next
         Next
