@@ -353,10 +353,11 @@ Public Class JobsSetupUtil
 
         p = path
 
-        ' Ensures a trailing backslash so that a file name can be appended: "C:\jobs" becomes
-        ' "C:\jobs\". A path that already ends in "\" is returned unchanged.
-        If Not p.EndsWith("\") Then
-            p = p + "\"
+        ' Ensures a trailing directory separator so that a file name can be appended: "C:\jobs"
+        ' becomes "C:\jobs\" on Windows, "/jobs" becomes "/jobs/" elsewhere. A path that already
+        ' ends in the separator is returned unchanged.
+        If Not p.EndsWith(IO.Path.DirectorySeparatorChar) Then
+            p = p + IO.Path.DirectorySeparatorChar
         End If
 
         Return p

@@ -250,7 +250,7 @@ Public Class Util
                     If pos > -1 And pos < temp.Length Then
                         For len = 0 To temp.Length - 1
                             c = temp.Substring(len, 1)
-                            If LEGAL_EMAIL_CHARS.IndexOf(c) > -1 Then
+                            If legalChars.IndexOf(c) > -1 Then
                                 email += c
                             End If
                         Next

@@ -1,0 +1,92 @@
+Imports System.IO
+Imports Cyvonia.Core.Config
+
+''' <summary>
+''' The Reader as every part uses it: the shipped cyvonia.config and configuration.xsd in config/,
+''' and the test's folder as the machine folder (Tests.dll.config).
+''' </summary>
+Public Class ConfigTests
+    Private ReadOnly Config As Reader = Reader.GetInstance()
+
+    <Fact>
+    Public Sub SettingsComeFromTheGlobalFileThenTheBuiltInDefaults()
+        Assert.True(Config.Initialized)
+        Assert.Equal("localhost", Config.GetSetting("Common.CyvoniaSMTPServer"))
+        Assert.Equal("dbserver.example", Config.GetSetting("Database.ServerName"))
+        Assert.Null(Config.GetSetting("Database.ServerName", False))
+        Assert.Equal("fallback", Config.GetSetting("No.Such.Key", True, "fallback"))
+        Assert.Equal("localhost", Config.GetSetting(" Common.CyvoniaSMTPServer ", True, "fallback"))
+    End Sub
+
+    <Fact>
+    Public Sub TypedGettersConvertAndFallBackToTheirDefault()
+        Assert.Equal(240, Config.GetSettingInt("BlastWizard.MessageCacheFlushIntervalInMinutes"))
+        Assert.Equal(240L, Config.GetSettingLong("BlastWizard.MessageCacheFlushIntervalInMinutes"))
+        Assert.Equal(240.0, Config.GetSettingDouble("BlastWizard.MessageCacheFlushIntervalInMinutes"))
+        Assert.True(Config.GetSettingBoolean("ListHygiene.ISPSpecificValidation.Enabled"))
+        Assert.False(Config.GetSettingBoolean("BusinessObjects.Spl.SFPartnerProvider.UseSandBox"))
+        Assert.Equal(7, Config.GetSettingInt("No.Such.Key", True, 7))
+        Assert.Equal(8L, Config.GetSettingLong("No.Such.Key", True, 8L))
+        Assert.Equal(1.5, Config.GetSettingDouble("No.Such.Key", True, 1.5))
+        Assert.True(Config.GetSettingBoolean("No.Such.Key", True, True))
+        Assert.Equal(3, Config.GetSettingInt("BlastWizard.CookieExpiryInHours", True, 7))
+        Assert.Equal(3L, Config.GetSettingLong("BlastWizard.CookieExpiryInHours", True, 8L))
+        Assert.Equal(3.0, Config.GetSettingDouble("BlastWizard.CookieExpiryInHours", True, 1.5))
+        Assert.False(Config.GetSettingBoolean("BusinessObjects.Spl.SFPartnerProvider.UseSandBox", True, True))
+        Assert.Throws(Of InvalidCastException)(Function() Config.GetSettingInt("Common.CyvoniaSMTPServer"))
+    End Sub
+
+    <Fact>
+    Public Sub KeysLikeAPrefixComeFromTheFileElseTheDefaults()
+        Assert.Equal(7, Config.GetKeysLike("ListHygiene.ISPSpecificValidation").Count)
+        ' The file has BlastWizard keys, so the defaults' are not added; it has no BusinessObjects keys.
+        Assert.Equal(3, Config.GetKeysLike("BlastWizard.").Count)
+        Assert.Equal({"BusinessObjects.Lists.BufSize", "BusinessObjects.Spl.SureScripts.FirstDaySpecial", "BusinessObjects.Spl.SFPartnerProvider.UseSandBox"},
+                     Config.GetKeysLike("BusinessObjects").Cast(Of String))
+        Assert.Empty(Config.GetKeysLike("BusinessObjects", False))
+    End Sub
+
+    ''' <summary>Writes the machine file whole, as a rename, so the reader never sees half of it.</summary>
+    Private Shared Sub WriteMachineFile(ByVal adds As String)
+        File.WriteAllText("cyvonia.config.new", "<c:configuration xmlns:c=""http://www.cyvonia.com""><configdata><name key=""m"">" & adds & "</name></configdata></c:configuration>")
+        File.Delete("cyvonia.config")
+        File.Move("cyvonia.config.new", "cyvonia.config")
+    End Sub
+
+    Private Function Eventually(ByVal key As String, ByVal expected As String) As String
+        Dim deadline As Date = Now.AddSeconds(20)
+        While Config.GetSetting(key) <> expected And Now < deadline
+            Threading.Thread.Sleep(100)
+        End While
+        Return Config.GetSetting(key)
+    End Function
+
+    <Fact>
+    Public Sub AMachineFileIsLaidOverTheGlobalOneAndReloadedWhenItChanges()
+        Try
+            WriteMachineFile("<add key=""Common.CyvoniaSMTPServer"" value=""mail.machine"" /><add key=""Database.ServerName"" value=""db.machine"" />")
+            Assert.Equal("mail.machine", Eventually("Common.CyvoniaSMTPServer", "mail.machine"))
+            Assert.Equal("validTLDs.txt", Config.GetSetting("ListHygiene.TLDFileName"))
+            Assert.Equal("db.machine", Config.GetSettingDefaultToDB("Mailer.ServerName"))
+            Assert.Equal("mail.machine", Config.GetSettingDefaultToCommon("Mailer.CyvoniaSMTPServer"))
+            Assert.Equal("admin@localhost", Config.GetSettingDefaultToCommon("Mailer.AlertMailToAddress"))
+            Assert.Null(Config.GetSettingDefaultToDB("Mailer.NoSuchKey"))
+
+            WriteMachineFile("<add key=""Common.CyvoniaSMTPServer"" value=""mail.changed"" />")
+            Assert.Equal("mail.changed", Eventually("Common.CyvoniaSMTPServer", "mail.changed"))
+        Finally
+            File.Delete("cyvonia.config")
+        End Try
+        Assert.Equal("localhost", Eventually("Common.CyvoniaSMTPServer", "localhost"))
+    End Sub
+
+    <Fact>
+    Public Sub NewDataSetReadsTheShippedConfiguration()
+        Dim ds As New NewDataSet
+        ds.ReadXml(Path.Combine("config", "cyvonia.config"))
+        Assert.Equal(1, ds.configuration.Count)
+        Assert.Equal({"Common", "ListHygiene", "BlastWizard"}, ds.configdefinition.Cast(Of NewDataSet.configdefinitionRow).Select(Function(r) r.section))
+        Assert.Equal({"Common", "ListHygiene", "BlastWizard"}, ds.name.Cast(Of NewDataSet.nameRow).Select(Function(r) r.key))
+        Assert.Equal(3, ds.configuration(0).GetconfigdataRows()(0).GetnameRows().Length)
+    End Sub
+End Class
