@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Windows.Forms
 
 Public Class UploadTests
     <Fact>
@@ -70,16 +69,11 @@ Public Class UploadTests
     Public Sub StopDuringTheLoadUploadsNothing()
         Dim contacts As String = String.Concat(Enumerable.Range(1, 400).Select(Function(i) Sync.Contact("C" & i, "p" & i & "@example.com", "P" & i)))
         Using sync As New Sync(contacts)
-            Dim timer As New Timer With {.Interval = 1}
-            AddHandler timer.Tick, Sub()
-                                       If sync.Form.btnStop.Visible Then
-                                           timer.Stop()
-                                           sync.Form.btnStop.PerformClick()
-                                       End If
-                                   End Sub
-            timer.Start()
+            ' Stop is pressed as soon as the load has begun to read the folder.
+            AddHandler sync.Form.rtbStatus.TextChanged, Sub()
+                                                             If sync.Form.rtbStatus.Text.Contains("Found 400 Contacts in") And sync.Form.btnStop.Visible Then sync.Form.btnStop.PerformClick()
+                                                         End Sub
             Dim status As String = sync.Run()
-            timer.Stop()
             Assert.Contains("Process stopped", status)
             Assert.True(sync.Form.btnSync.Visible)
             Assert.Empty(sync.Service("Contacts"))
