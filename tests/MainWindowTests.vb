@@ -42,6 +42,7 @@ Public Class MainWindowTests
                     dlg.btnSave.PerformClick()
                 End Sub)
             Dim s = TalriNex.My.MySettings.Default
+            Assert.True(frm.Enabled)
             Assert.Equal("key-1", s.ServiceKey)
             Assert.False(s.Results)
             Assert.Equal("Local", s.ConflictResolution)

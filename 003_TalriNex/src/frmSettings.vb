@@ -104,7 +104,9 @@ Public Class frmSettings
         My.Settings.Save()
 
         ' Hide keeps this instance alive. Load runs only on the first Show, so a later Show
-        ' displays the control values as last left, not reread settings.
+        ' displays the control values as last left, not reread settings. The dialog result ends
+        ' ShowDialog as Cancel's does, which under Mono is what enables the main window again.
+        Me.DialogResult = DialogResult.OK
         Me.Hide()
 
     End Sub

@@ -19,8 +19,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute(""), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
         Public Property ServiceKey() As String
             Get
                 Return CType(Me("ServiceKey"), String)
@@ -32,8 +31,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("True"), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")> _
         Public Property Upload() As Boolean
             Get
                 Return CType(Me("Upload"), Boolean)
@@ -45,8 +43,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("True"), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")> _
         Public Property Download() As Boolean
             Get
                 Return CType(Me("Download"), Boolean)
@@ -58,8 +55,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("True"), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")> _
         Public Property Results() As Boolean
             Get
                 Return CType(Me("Results"), Boolean)
@@ -71,8 +67,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("False"), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
         Public Property CreateSeperateLists() As Boolean
             Get
                 Return CType(Me("CreateSeperateLists"), Boolean)
@@ -84,8 +79,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("False"), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
         Public Property CreateListTextFiles() As Boolean
             Get
                 Return CType(Me("CreateListTextFiles"), Boolean)
@@ -97,8 +91,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("Ask"), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Configuration.DefaultSettingValueAttribute("Ask")> _
         Public Property ConflictResolution() As String
             Get
                 Return CType(Me("ConflictResolution"), String)
@@ -110,8 +103,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("5"), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Configuration.DefaultSettingValueAttribute("5")> _
         Public Property MaxTransferAmount() As Integer
             Get
                 Return CType(Me("MaxTransferAmount"), Integer)
@@ -123,8 +115,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("01/01/1970 00:00:00"), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Configuration.DefaultSettingValueAttribute("01/01/1970 00:00:00")> _
         Public Property LastUploadTime() As Date
             Get
                 Return CType(Me("LastUploadTime"), Date)
@@ -136,8 +127,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("01/01/1970 00:00:00"), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Configuration.DefaultSettingValueAttribute("01/01/1970 00:00:00")> _
         Public Property LastDownloadTime() As Date
             Get
                 Return CType(Me("LastDownloadTime"), Date)
@@ -148,8 +138,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
         Public Property SelectedFolders() As Global.System.Collections.Specialized.StringCollection
             Get
                 Return CType(Me("SelectedFolders"), Global.System.Collections.Specialized.StringCollection)
@@ -160,8 +149,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.SettingsManageabilityAttribute(Global.System.Configuration.SettingsManageability.Roaming)> _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
         Public Property SelectedFields() As Global.System.Collections.Specialized.StringCollection
             Get
                 Return CType(Me("SelectedFields"), Global.System.Collections.Specialized.StringCollection)
