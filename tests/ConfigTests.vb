@@ -39,45 +39,30 @@ Public Class ConfigTests
     <Fact>
     Public Sub KeysLikeAPrefixComeFromTheFileElseTheDefaults()
         Assert.Equal(7, Config.GetKeysLike("ListHygiene.ISPSpecificValidation").Count)
-        ' The file has BlastWizard keys, so the defaults' are not added; it has no BusinessObjects keys.
+        ' The file has BlastWizard keys, so the defaults' are not added; it has no BusinessObjects.Spl keys.
         Assert.Equal(3, Config.GetKeysLike("BlastWizard.").Count)
-        Assert.Equal({"BusinessObjects.Lists.BufSize", "BusinessObjects.Spl.SureScripts.FirstDaySpecial", "BusinessObjects.Spl.SFPartnerProvider.UseSandBox"},
-                     Config.GetKeysLike("BusinessObjects").Cast(Of String))
-        Assert.Empty(Config.GetKeysLike("BusinessObjects", False))
+        Assert.Equal({"BusinessObjects.Spl.SureScripts.FirstDaySpecial", "BusinessObjects.Spl.SFPartnerProvider.UseSandBox"},
+                     Config.GetKeysLike("BusinessObjects.Spl").Cast(Of String))
+        Assert.Empty(Config.GetKeysLike("BusinessObjects.Spl", False))
     End Sub
-
-    ''' <summary>Writes the machine file whole, as a rename, so the reader never sees half of it.</summary>
-    Private Shared Sub WriteMachineFile(ByVal adds As String)
-        File.WriteAllText("cyvonia.config.new", "<c:configuration xmlns:c=""http://www.cyvonia.com""><configdata><name key=""m"">" & adds & "</name></configdata></c:configuration>")
-        File.Delete("cyvonia.config")
-        File.Move("cyvonia.config.new", "cyvonia.config")
-    End Sub
-
-    Private Function Eventually(ByVal key As String, ByVal expected As String) As String
-        Dim deadline As Date = Now.AddSeconds(20)
-        While Config.GetSetting(key) <> expected And Now < deadline
-            Threading.Thread.Sleep(100)
-        End While
-        Return Config.GetSetting(key)
-    End Function
 
     <Fact>
     Public Sub AMachineFileIsLaidOverTheGlobalOneAndReloadedWhenItChanges()
         Try
-            WriteMachineFile("<add key=""Common.CyvoniaSMTPServer"" value=""mail.machine"" /><add key=""Database.ServerName"" value=""db.machine"" />")
-            Assert.Equal("mail.machine", Eventually("Common.CyvoniaSMTPServer", "mail.machine"))
+            MachineConfig.Lay("Common.CyvoniaSMTPServer", "mail.machine", "Database.ServerName", "db.machine")
+            Assert.Equal("mail.machine", Config.GetSetting("Common.CyvoniaSMTPServer"))
             Assert.Equal("validTLDs.txt", Config.GetSetting("ListHygiene.TLDFileName"))
             Assert.Equal("db.machine", Config.GetSettingDefaultToDB("Mailer.ServerName"))
             Assert.Equal("mail.machine", Config.GetSettingDefaultToCommon("Mailer.CyvoniaSMTPServer"))
             Assert.Equal("admin@localhost", Config.GetSettingDefaultToCommon("Mailer.AlertMailToAddress"))
             Assert.Null(Config.GetSettingDefaultToDB("Mailer.NoSuchKey"))
 
-            WriteMachineFile("<add key=""Common.CyvoniaSMTPServer"" value=""mail.changed"" />")
-            Assert.Equal("mail.changed", Eventually("Common.CyvoniaSMTPServer", "mail.changed"))
+            MachineConfig.Lay("Common.CyvoniaSMTPServer", "mail.changed")
+            Assert.Equal("mail.changed", Config.GetSetting("Common.CyvoniaSMTPServer"))
         Finally
-            File.Delete("cyvonia.config")
+            MachineConfig.Remove()
         End Try
-        Assert.Equal("localhost", Eventually("Common.CyvoniaSMTPServer", "localhost"))
+        Assert.Equal("localhost", Config.GetSetting("Common.CyvoniaSMTPServer"))
     End Sub
 
     <Fact>
@@ -85,8 +70,8 @@ Public Class ConfigTests
         Dim ds As New NewDataSet
         ds.ReadXml(Path.Combine("config", "cyvonia.config"))
         Assert.Equal(1, ds.configuration.Count)
-        Assert.Equal({"Common", "ListHygiene", "BlastWizard"}, ds.configdefinition.Cast(Of NewDataSet.configdefinitionRow).Select(Function(r) r.section))
-        Assert.Equal({"Common", "ListHygiene", "BlastWizard"}, ds.name.Cast(Of NewDataSet.nameRow).Select(Function(r) r.key))
-        Assert.Equal(3, ds.configuration(0).GetconfigdataRows()(0).GetnameRows().Length)
+        Assert.Equal({"Common", "ListHygiene", "BusinessObjects", "BlastWizard"}, ds.configdefinition.Cast(Of NewDataSet.configdefinitionRow).Select(Function(r) r.section))
+        Assert.Equal({"Common", "ListHygiene", "BusinessObjects", "BlastWizard"}, ds.name.Cast(Of NewDataSet.nameRow).Select(Function(r) r.key))
+        Assert.Equal(4, ds.configuration(0).GetconfigdataRows()(0).GetnameRows().Length)
     End Sub
 End Class
