@@ -1,6 +1,8 @@
 Imports Cyvonia.Core.Common
 
 Public Class PoolsManagerTests
+    Inherits ConfiguredTest
+
     <Fact>
     Public Sub CheckOutMovesAnIdleObjectToBusyAndCheckInBringsItBack()
         Dim pool As New PoolsManager

@@ -6,6 +6,8 @@ Imports Cyvonia.Core.Config
 ''' and the test's folder as the machine folder (Tests.dll.config).
 ''' </summary>
 Public Class ConfigTests
+    Inherits ConfiguredTest
+
     Private ReadOnly Config As Reader = Reader.GetInstance()
 
     <Fact>

@@ -1,6 +1,8 @@
 Imports System.Windows.Forms
 
 Public Class DownloadTests
+    Inherits ConfiguredTest
+
     Private Const Changed As String = "<Contacts><service_key>acct</service_key><EntryID>C1</EntryID><Email1Address>ann@example.com</Email1Address>" & _
         "<FirstName>Annie</FirstName><LastName>Doe</LastName><Categories>Friends</Categories><service_modified>2026-06-01T00:00:00</service_modified></Contacts>"
     Private Const NewOne As String = "<Contacts><service_key>acct</service_key><EntryID /><Email1Address>nina@example.com</Email1Address>" & _

@@ -114,3 +114,15 @@ Friend Module MachineConfig
         Return config.GetSetting(key)
     End Function
 End Module
+
+''' <summary>
+''' Every test class starts from this. Under Mono, once System.Web's configuration has been read
+''' (the Outlander proxy does), the test host's appSettings (Tests.dll.config, which the test host
+''' names for the test's domain) are no longer found, while a program's own config file still is;
+''' loading the reader before anything else keeps its folders.
+''' </summary>
+Public MustInherit Class ConfiguredTest
+    Protected Sub New()
+        Cyvonia.Core.Config.Reader.GetInstance()
+    End Sub
+End Class

@@ -3,6 +3,8 @@ Imports System.Windows.Forms
 Imports TalriNex
 
 Public Class MainWindowTests
+    Inherits ConfiguredTest
+
     Private Const TwoStores As String = "<outlook><folder name='Personal Folders'><folder name='Contacts' type='olContactItem'>" & _
         "<item class='ContactItem'><property name='Email1Address'>ann@example.com</property></item></folder></folder>" & _
         "<folder name='Archive'><folder name='Old Contacts' type='olContactItem' /></folder></outlook>"

@@ -1,4 +1,6 @@
 Public Class ResultsTests
+    Inherits ConfiguredTest
+
     Private Shared Function Result(ByVal table As String, ByVal id As Integer, ByVal entryId As String, ByVal status As String, Optional ByVal details As String = "") As String
         Return "<" & table & "><service_key>acct</service_key><id>" & id & "</id><entry_id>" & entryId & "</entry_id><job_number>100</job_number>" & _
             "<roster_ordinal>" & id * 10 & "</roster_ordinal><subject>Spring</subject><view_doc_url>http://view/" & id & "</view_doc_url>" & _

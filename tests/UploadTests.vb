@@ -1,6 +1,8 @@
 Imports System.IO
 
 Public Class UploadTests
+    Inherits ConfiguredTest
+
     <Fact>
     Public Sub PeopleModeInsertsThenSendsOnlyTheChangedContact()
         Using sync As New Sync(Sync.Contact("C1", "ann@example.com", "Ann") & Sync.Contact("C2", "bob@example.com", "Bob"))

@@ -2,6 +2,8 @@ Imports System.Collections.Specialized
 Imports Cyvonia.Core.Common
 
 Public Class UtilTextTests
+    Inherits ConfiguredTest
+
     <Fact>
     Public Sub CleaningKeepsOnlyTheCharactersEachFieldAllows()
         Assert.Equal("ab" & vbTab & "c", Util.CleanASCII("a" & Chr(1) & "b" & vbTab & "c", True))
@@ -126,6 +128,8 @@ Public Class UtilTextTests
 End Class
 
 Public Class HtmlHelperTests
+    Inherits ConfiguredTest
+
     Private Const Page As String = "<html><head><meta http-equiv=""Content-Type"" content=""text/html; charset=iso-8859-1"">" & _
         "<meta name=""keywords"" content=""sale, spring""><title>Spring" & vbCrLf & "Sale</title></head><BODY class=""x"">Hello" & vbCrLf & "world</body></html>"
 

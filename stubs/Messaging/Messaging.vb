@@ -72,7 +72,11 @@ Public Class MessageQueue
         End If
         Dim x As New XElement("message", New XAttribute("label", label), New XAttribute("priority", msg.Priority.ToString), _
             New XAttribute("recoverable", msg.Recoverable), If(msg.Body Is Nothing, "", msg.Body.ToString))
-        x.Save(IO.Path.Combine(Folder(), Date.UtcNow.Ticks.ToString("D19") & "_" & Guid.NewGuid.ToString("N") & ".xml"))
+        ' Line breaks are written as character references, so the body is read back as sent.
+        Using w As Xml.XmlWriter = Xml.XmlWriter.Create(IO.Path.Combine(Folder(), Date.UtcNow.Ticks.ToString("D19") & "_" & Guid.NewGuid.ToString("N") & ".xml"), _
+                New Xml.XmlWriterSettings With {.NewLineHandling = Xml.NewLineHandling.Entitize})
+            x.Save(w)
+        End Using
     End Sub
 
     Public Sub Close()
