@@ -216,7 +216,7 @@ Public Class Cryptography
             If IsNothing(appServer) Then
                 strPublicKeyFile = GetInstance.GetSettingDefaultToCommon("Common.ServerCustomerDirectory") & PUBLIC_KEY_XML_FILE
             Else
-                strPublicKeyFile = appServer.MapPath(GetInstance.GetSetting("BlastWizard.CustomerVirtualDirectory", True) & "\" & PUBLIC_KEY_XML_FILE)
+                strPublicKeyFile = appServer.MapPath(GetInstance.GetSetting("BlastWizard.CustomerVirtualDirectory", True) & "/" & PUBLIC_KEY_XML_FILE)
             End If
             If (Not IsNothing(toEncrypt) AndAlso Not toEncrypt.Equals("")) And _
                     Not IsNothing(RSA) And _

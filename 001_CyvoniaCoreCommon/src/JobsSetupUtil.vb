@@ -165,10 +165,10 @@ Public Class JobsSetupUtil
         Dim sMessageContents As StringCollection
         Dim sw As StreamWriter
 
-        ' For customer "1234" and datashare "7", this maps
-        ' <CustomerVirtualDirectory>\00001234_0007 followed by the DirFlash setting to a physical
+        ' For customer "1234" and datashare "7", this maps the virtual path
+        ' <CustomerVirtualDirectory>/00001234_0007 followed by the DirFlash setting to a physical
         ' path.
-        sFlashPathName = appServer.MapPath(Core.Config.Reader.GetInstance().GetSetting("BlastWizard.CustomerVirtualDirectory", True) & "\" & sCustNo & "_" & sDS & Core.Config.Reader.GetInstance().GetSetting("BlastWizard.DirFlash", True))
+        sFlashPathName = appServer.MapPath(Core.Config.Reader.GetInstance().GetSetting("BlastWizard.CustomerVirtualDirectory", True) & "/" & sCustNo & "_" & sDS & Core.Config.Reader.GetInstance().GetSetting("BlastWizard.DirFlash", True))
 
         'Create Dir if it does not exist
         Try
