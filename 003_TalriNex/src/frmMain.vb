@@ -747,11 +747,7 @@ Public Class frmMain
             For Each oRow In contactTbl.Rows
                 sEntryID = _olBO.CreateContact(ServiceValues(oRow, ContactCategories(categoryTbl, "email_address", oRow("Email1Address").ToString)))
                 If sEntryID = "" Then Return False
-
-                Dim newRow As DataRow = consumeDS.Tables("ConsumedContacts").NewRow
-                newRow("email_address") = oRow("Email1Address")
-                newRow("entry_id") = sEntryID
-                consumeDS.Tables("ConsumedContacts").Rows.Add(newRow)
+                AddConsumedContact(consumeDS, oRow("Email1Address").ToString, sEntryID)
             Next
             Return True
         Catch eh As Exception
@@ -793,11 +789,7 @@ Public Class frmMain
                         If Not _olBO.UpdateContact(sEntryID, local_values) Then Return False
                     End If
                 End If
-
-                Dim newRow As DataRow = consumeDS.Tables("ConsumedContacts").NewRow
-                newRow("email_address") = oRow("Email1Address")
-                newRow("entry_id") = sEntryID
-                consumeDS.Tables("ConsumedContacts").Rows.Add(newRow)
+                AddConsumedContact(consumeDS, oRow("Email1Address").ToString, sEntryID)
             Next
             Return True
         Catch eh As Exception
@@ -805,6 +797,15 @@ Public Class frmMain
             Return False
         End Try
     End Function
+    ''' <summary>
+    ''' Records a downloaded contact as taken, with the entry ID it has in Outlook.
+    ''' </summary>
+    Private Sub AddConsumedContact(ByVal consumeDS As DataSet, ByVal emailAddress As String, ByVal entryID As String)
+        Dim newRow As DataRow = consumeDS.Tables("ConsumedContacts").NewRow
+        newRow("email_address") = emailAddress
+        newRow("entry_id") = entryID
+        consumeDS.Tables("ConsumedContacts").Rows.Add(newRow)
+    End Sub
     ''' <summary>
     ''' Shows the fields whose values differ and returns the version chosen: "Cyvonia", "Local" or
     ''' "Nothing".

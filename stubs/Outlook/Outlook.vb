@@ -113,7 +113,7 @@ Public Class [NameSpace]
 
     ''' <summary>The default Contacts folder is the first contacts folder of the first store.</summary>
     Public Function GetDefaultFolder(ByVal folderType As OlDefaultFolders) As MAPIFolder
-        Dim wanted As OlItemType = If(folderType = OlDefaultFolders.olFolderJournal, OlItemType.olJournalItem, OlItemType.olContactItem)
+        Dim wanted As OlItemType = Global.Microsoft.Office.Interop.Outlook.Folders.ItemTypeOf(folderType)
         For Each f As Folder In Folders.Item(0).Folders
             If f.DefaultItemType = wanted Then Return f
         Next
@@ -206,9 +206,14 @@ Public Class Folders
         End Get
     End Property
 
+    ''' <summary>The kind of item that a folder of the given kind holds.</summary>
+    Friend Shared Function ItemTypeOf(ByVal folderType As OlDefaultFolders) As OlItemType
+        Return If(folderType = OlDefaultFolders.olFolderJournal, OlItemType.olJournalItem, OlItemType.olContactItem)
+    End Function
+
     ''' <summary>Adds a subfolder holding the default item type of the given folder kind.</summary>
     Public Function Add(ByVal name As String, Optional ByVal type As OlDefaultFolders = OlDefaultFolders.olFolderContacts) As MAPIFolder
-        Dim itemType As OlItemType = If(type = OlDefaultFolders.olFolderJournal, OlItemType.olJournalItem, OlItemType.olContactItem)
+        Dim itemType As OlItemType = ItemTypeOf(type)
         Dim e As New XElement("folder", New XAttribute("name", name), New XAttribute("type", itemType.ToString), _
             New XAttribute("entryid", Guid.NewGuid.ToString("N").ToUpper))
         _parent.Add(e)
