@@ -5,9 +5,11 @@ Public Class UploadTests
 
     <Fact>
     Public Sub PeopleModeInsertsThenSendsOnlyTheChangedContact()
-        Using sync As New Sync(Sync.Contact("C1", "ann@example.com", "Ann") & Sync.Contact("C2", "bob@example.com", "Bob"))
+        ' Cy's address is empty: Outlook gives it no value, so Cy is not sent.
+        Using sync As New Sync(Sync.Contact("C1", "ann@example.com", "Ann") & Sync.Contact("C2", "bob@example.com", "Bob") & Sync.Contact("C3", "", "Cy"))
             Dim status As String = sync.Run()
-            Assert.Contains("Found 2 Contacts in '//Personal Folders/Contacts'", status)
+            Assert.Contains("Found 3 Contacts in '//Personal Folders/Contacts'", status)
+            Assert.Contains("Found 2 Contacts with Email Addresses", status)
             Assert.Contains("Inserted: 2, Updated: 0, Ignored: 0", status)
             Assert.Contains(": Done", status)
             Assert.Equal({"Ann", "Bob"}, sync.Service("Contacts").Select(Function(r) r("FirstName").ToString))

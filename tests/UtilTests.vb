@@ -150,6 +150,8 @@ Public Class HtmlHelperTests
     <Fact>
     Public Sub HtmlBecomesTextWithEachLinkFollowedByItsAddress()
         Dim text As String = Util.ConvertHTML2Text("<html><body><p>See <a href=""http://shop.example/"">our <b>shop</b></a> and <a href=""mailto:a@example.com"">mail</a>.</p><a name=""x"">anchor</a></body></html>")
-        Assert.Equal("See our shop [http://shop.example/]  and mail [mailto:a@example.com] .anchor", text)
+        Assert.Equal("See our shop [http://shop.example/]  and mail [mailto:a@example.com] ." & vbCrLf & "anchor", text)
+        text = Util.ConvertHTML2Text("<html><body><h1>Sale</h1><p>Shoes &amp; boots at <a href=""http://shop.example/a"">the shop</a>.</p><p>End<br>of sale</p></body></html>")
+        Assert.Equal({"Sale", "Shoes & boots at the shop [http://shop.example/a] .", "End", "of sale"}, Split(text, vbCrLf))
     End Sub
 End Class

@@ -184,7 +184,7 @@ Public Class EmailValidator
             ' See if the domainPart is a numeric IP address
             ' First check if it is a numeric IP address. If yes then check that all the four parts 
             ' of the IP address are in range. If yes, then return True else return False.
-            sX = "\^\[(\d{1,3})\.(\d{1,3})\.(\d{1,3})\.(\d{1,3})\]$"
+            sX = "^\[(\d{1,3})\.(\d{1,3})\.(\d{1,3})\.(\d{1,3})\]$"
             If Regex.IsMatch(domainPart, sX) Then
                 For i As Integer = 0 To Parts.Length - 1
                     If Val(Parts(i)) > 255 Or Val(Parts(i)) < 0 Then

@@ -67,16 +67,25 @@ Public Class HTMLElement
         End Get
     End Property
 
-    ''' <summary>The element's text; setting it replaces the element's content with that text.</summary>
+    Private Shared ReadOnly BlockNames As String() = {"p", "div", "li", "tr", "h1", "h2", "h3", "h4", "h5", "h6"}
+
+    ''' <summary>The element's text, a line break for each br and between blocks; setting it replaces the element's content with that text.</summary>
     Public Property innerText() As String
         Get
-            Return Hap.HtmlEntity.DeEntitize(_node.InnerText)
+            Return TextOf(_node).TrimEnd(vbCrLf.ToCharArray)
         End Get
         Set(ByVal value As String)
             _node.RemoveAllChildren()
             _node.AppendChild(_node.OwnerDocument.CreateTextNode(Hap.HtmlDocument.HtmlEncode(value)))
         End Set
     End Property
+
+    Private Shared Function TextOf(ByVal node As Hap.HtmlNode) As String
+        If node.NodeType = Hap.HtmlNodeType.Text Then Return Hap.HtmlEntity.DeEntitize(node.InnerText)
+        If node.Name = "br" Then Return vbCrLf
+        Dim text As String = String.Concat(node.ChildNodes.Select(AddressOf TextOf))
+        Return If(BlockNames.Contains(node.Name), text & vbCrLf, text)
+    End Function
 
     Public ReadOnly Property href() As String
         Get

@@ -319,9 +319,10 @@ Public MustInherit Class OutlookItem
         Folder = e.Parent
     End Sub
 
+    ''' <summary>The property's text, or Nothing where it is missing or empty: Outlook gives an empty field no value.</summary>
     Friend Function GetValue(ByVal name As String) As Object
         For Each p As XElement In Element.Elements("property")
-            If CStr(p.Attribute("name")) = name Then Return p.Value
+            If CStr(p.Attribute("name")) = name AndAlso p.Value <> "" Then Return p.Value
         Next
         Return Nothing
     End Function
