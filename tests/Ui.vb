@@ -17,6 +17,9 @@ Friend Module Ui
         Directory.CreateDirectory(dir)
         Environment.SetEnvironmentVariable("TALRINEX_OUTLOOK_FILE", Path.Combine(dir, "outlook.xml"))
         If outlookXml IsNot Nothing Then File.WriteAllText(Path.Combine(dir, "outlook.xml"), outlookXml)
+        ' Mono's Reset saves only the values already read: without this read, the first Reset of a
+        ' test run would keep what the last run saved.
+        Dim loaded As String = TalriNex.My.MySettings.Default.ServiceKey
         TalriNex.My.MySettings.Default.Reset()
         Return dir
     End Function
