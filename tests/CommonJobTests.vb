@@ -17,6 +17,7 @@ Public Class EmailValidatorTests
         Assert.Equal(EValidationStatus.InvalidSyntax, v.IsValidSyntax("ann@example..com"))
         Assert.Equal(EValidationStatus.InvalidSyntax, v.IsValidSyntax("ann@example.nosuchtld"))
         Assert.Equal(EValidationStatus.Valid, v.IsValidSyntax("ann@[192.168.10.1]"))
+        Assert.Equal(EValidationStatus.InvalidSyntax, v.IsValidSyntax("ann@[300.168.10.1]"))
         Assert.Equal(EValidationStatus.Valid, v.IsValidSyntax("ann_lee@yahoo.com"))
         Assert.Equal(EValidationStatus.InvalidYahoo, v.IsValidSyntax("9ann@yahoo.com"))
         Assert.Equal(EValidationStatus.InvalidAOL, v.IsValidSyntax("ab@aol.com"))

@@ -187,7 +187,7 @@ Public Class EmailValidator
             sX = "^\[(\d{1,3})\.(\d{1,3})\.(\d{1,3})\.(\d{1,3})\]$"
             If Regex.IsMatch(domainPart, sX) Then
                 For i As Integer = 0 To Parts.Length - 1
-                    If Val(Parts(i)) > 255 Or Val(Parts(i)) < 0 Then
+                    If Val(Parts(i).TrimStart("["c)) > 255 Or Val(Parts(i).TrimStart("["c)) < 0 Then
                         Return False
                     End If
                 Next
