@@ -15,6 +15,9 @@ Public Class EmailValidatorTests
         Assert.Equal(EValidationStatus.InvalidSyntax, v.IsValidSyntax("no-at-sign"))
         Assert.Equal(EValidationStatus.InvalidSyntax, v.IsValidSyntax("ann lee@example.com"))
         Assert.Equal(EValidationStatus.InvalidSyntax, v.IsValidSyntax("ann@example..com"))
+        Assert.Equal(EValidationStatus.InvalidSyntax, v.IsValidSyntax("ann..lee@example.com"))
+        Assert.Equal(EValidationStatus.InvalidSyntax, v.IsValidSyntax(".ann@example.com"))
+        Assert.Equal(EValidationStatus.InvalidSyntax, v.IsValidSyntax("ann@example.com@example.com"))
         Assert.Equal(EValidationStatus.InvalidSyntax, v.IsValidSyntax("ann@example.nosuchtld"))
         Assert.Equal(EValidationStatus.Valid, v.IsValidSyntax("ann@[192.168.10.1]"))
         Assert.Equal(EValidationStatus.InvalidSyntax, v.IsValidSyntax("ann@[300.168.10.1]"))
@@ -47,7 +50,11 @@ Public Class QueueTests
         Dim dir As String = Queues.NewFolder()
         Diagnostics.SendMessageToLogIT(New ErrorInfo("host1", "app1", "fn1", 3, "it's broken", "details", "J1", 42))
         Diagnostics.SendMessageToLogIT(New ErrorInfo("host1", "app1", "fn1", 3, "it broke", "details", "J1", 42), False)
-        Dim db As XElement = Queues.Received(dir, "private$", "logit_db").Single
+        Diagnostics.SendMessageToLogIT(New ErrorInfo("host1", "app2"))
+        Dim dbs As XElement() = Queues.Received(dir, "private$", "logit_db")
+        ' Numbers left empty are written as 0, so the statement stays valid.
+        Assert.Contains("'app2','',0,'',0,", dbs(1).Value)
+        Dim db As XElement = dbs(0)
         Assert.Equal("DB=localhost.logit", db.@label)
         Assert.StartsWith("insert into log (host,application,", db.Value)
         Assert.Contains("'app1','fn1',3,'J1',42,", db.Value)
@@ -112,7 +119,7 @@ Public Class MailTests
             Util.Notify("ops@example.com", "app@example.com", "s1", "b1", "app")
             Diagnostics.Notify("ops@example.com", "s2", "b2", "app")
             Diagnostics.Notify("ops@example.com", "s3", "<b>b3</b>", "utf-8", True, "app")
-            Diagnostics.Notify("app@example.com", "ops@example.com", "s4", "b4", "app", attachment)
+            Diagnostics.Notify("app@example.com", "ops@example.com;boss@example.com", "s4", "b4", "app", attachment)
             Diagnostics.Notify("app@example.com", "ops@example.com", "s5", "b5", "", False, "app", "")
             Diagnostics.Notify("app@example.com", "a@example.com,b@example.com", "s6", "b6", "app")
             Dim mails As List(Of String) = Sent(sink, 6)
@@ -124,6 +131,7 @@ Public Class MailTests
             Assert.Contains("text/html", mails(2))
             Assert.Contains("application/octet-stream; name=", mails(3))
             Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("report body")), mails(3))
+            Assert.Contains("boss@example.com", mails(3))
             Assert.Contains("b@example.com", mails(5))
         End Using
     End Sub
@@ -198,14 +206,16 @@ Public Class JobFiles
     End Sub
 
     <Fact>
-    Public Sub AJobWithoutItsTypeGivesAnEmptyFileAndALoggedError()
+    Public Sub AJobWithoutItsTypeFailsWithALoggedError()
         Dim queue As String = Queues.NewFolder()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "jobs-" & Guid.NewGuid.ToString("N"))
         Dim job As New JobSetup
         job.Job.AddJobRow(job.Job.NewJobRow)
-        Assert.True(JobsSetupUtil.CreateJobScheduleFile(42, "ann", "1234", "7", job, "WEB1", dir, "Blast", "http://web1/"))
+        Assert.False(JobsSetupUtil.CreateJobScheduleFile(42, "ann", "1234", "7", job, "WEB1", dir, "Blast", "http://web1/"))
         Assert.Equal("", File.ReadAllText(Directory.GetFiles(dir).Single))
-        Assert.Contains("ConvertToStrCollection failed for customer: 00001234 Datashare: 0007", Queues.Received(queue, "private$", "logit_db").Single.Value)
+        Assert.False(JobsSetupUtil.QueueJobScheduleFile(42, "ann", "1234", "7", job, "WEB1", ".\private$\jobs", "Blast", "http://web1/"))
+        Assert.Empty(Queues.Received(queue, "private$", "jobs"))
+        Assert.All(Queues.Received(queue, "private$", "logit_db"), Sub(m) Assert.Contains("ConvertToStrCollection failed for customer: 00001234 Datashare: 0007", m.Value))
     End Sub
 End Class
 
@@ -261,6 +271,6 @@ Public Class SplListRequestTests
     <Fact>
     Public Sub TheRequestIsWrittenAsItsFieldsJoinedBySemicolons()
         Dim r As New SplListRequest With {.QFilePath = "/lists/a.csv", .QCustomerNo = "1234", .QUserID = "42", .QListDesc = "Spring"}
-        Assert.Equal("/lists/a.csv;1234;;42;Spring", r.ToString())
+        Assert.Equal("/lists/a.csv;1234;;42;Spring", String.Format("{0}", r))
     End Sub
 End Class

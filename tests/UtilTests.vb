@@ -47,6 +47,8 @@ Public Class UtilTextTests
         Assert.Equal("x-x-x", Util.StringReplace("a-A-a", "a", "x", StringRepaceMode.CaseInsensitive))
         Assert.Equal("x-A-x", Util.StringReplace("a-A-a", "a", "x", StringRepaceMode.CaseSensitive))
         Assert.Equal("D:\share\x", Util.StringReplace("C:\share\x", "c:\", "D:\", StringRepaceMode.CaseInsensitive))
+        Assert.Equal("\\fs1\d$\x", Util.StringReplace("\\fs1\C$\x", "\c$\", "\d$\", StringRepaceMode.CaseInsensitive))
+        Assert.Equal("a-b (1)", Util.StringReplace("a.b (1)", ".", "-", StringRepaceMode.CaseSensitive))
     End Sub
 
     <Fact>
@@ -61,8 +63,8 @@ Public Class UtilTextTests
         Dim customer As String = Nothing, datashare As String = Nothing
         Assert.True(Util.DecodeServiceKey(Util.EncodeServiceKey("1234", "7"), customer, datashare))
         Assert.Equal({"00001234", "0007"}, {customer, datashare})
-        Assert.True(Util.DecodeServiceKey(Util.Base64("55" & vbTab & "3", False), customer, datashare))
-        Assert.Equal({"00000055", "0003"}, {customer, datashare})
+        ' A key that is not encrypted is refused.
+        Assert.False(Util.DecodeServiceKey(Util.Base64("55" & vbTab & "3", False), customer, datashare))
         Assert.False(Util.DecodeServiceKey(Util.Base64("no tab", False), customer, datashare))
     End Sub
 

@@ -123,7 +123,7 @@ Public Class Diagnostics
 
     Private Shared Sub LogToFile(ByVal errInfo As ErrorInfo)
         Dim label As String
-        Dim q As System.Messaging.MessageQueue
+        Dim q As System.Messaging.MessageQueue = Nothing
         Dim msg As Message
         Dim body As String
         Try
@@ -132,7 +132,7 @@ Public Class Diagnostics
             label = "FILE=" & GetInstance().GetSetting("Common.LogFileName", False)
 
             body = System.Net.Dns.GetHostName() & ":" & errInfo.application & ":" & errInfo.originating_function & ":" & errInfo.error_number & _
-                  ":" & errInfo.job_number & ":" & errInfo.user_number & ":" & errInfo.message_kind & ":" & CStr(errInfo.errSeverity) & ":" & errInfo.message & ":" & Now & errInfo.extended_message
+                  ":" & errInfo.job_number & ":" & errInfo.user_number & ":" & errInfo.message_kind & ":" & CStr(errInfo.errSeverity) & ":" & errInfo.message & ":" & Now & ":" & errInfo.extended_message
 
             msg = New Message()
             msg.Formatter = New ActiveXMessageFormatter()
@@ -144,6 +144,8 @@ Public Class Diagnostics
             mail.Send(GetInstance().GetSetting("Common.AlertMailFromAddress", True), GetInstance().GetSetting("Common.AlertMailToAddress", True), _
                 "Diagnostics.LogToFile failed bcoz of :" & exp.Message, exp.StackTrace)
             Exit Sub
+        Finally
+            If Not q Is Nothing Then q.Close()
         End Try
     End Sub
 
@@ -156,7 +158,7 @@ Public Class Diagnostics
 
     Private Shared Sub LogToDB(ByVal errInfo As ErrorInfo)
         Dim label As String
-        Dim q As System.Messaging.MessageQueue
+        Dim q As System.Messaging.MessageQueue = Nothing
         Dim msg As Message
         Dim body As String
         Try
@@ -164,8 +166,8 @@ Public Class Diagnostics
             label = "DB=" & GetInstance().GetSetting("Common.LogHostAndDBName", False)
             body = "insert into log (host,application,originating_function,error_number,job_number,"
             body &= "user_number,message_kind,severity,message,event_date_time,extended_message)"
-            body &= " values ('" & System.Net.Dns.GetHostName() & "','" & SqlText(errInfo.application) & "','" & SqlText(errInfo.originating_function) & "'," & errInfo.error_number & _
-                ",'" & SqlText(errInfo.job_number) & "'," & errInfo.user_number & ",'" & SqlText(errInfo.message_kind) & "'," & CStr(errInfo.errSeverity) & ",'" & SqlText(errInfo.message) & "',Now()," & _
+            body &= " values ('" & System.Net.Dns.GetHostName() & "','" & SqlText(errInfo.application) & "','" & SqlText(errInfo.originating_function) & "'," & Val(errInfo.error_number) & _
+                ",'" & SqlText(errInfo.job_number) & "'," & Val(errInfo.user_number) & ",'" & SqlText(errInfo.message_kind) & "'," & CStr(errInfo.errSeverity) & ",'" & SqlText(errInfo.message) & "',Now()," & _
                 "'" & SqlText(errInfo.extended_message) & "')"
 
             Debug.WriteLine(body)
@@ -179,6 +181,8 @@ Public Class Diagnostics
             mail.Send(GetInstance().GetSetting("Common.AlertMailFromAddress", True), GetInstance().GetSetting("Common.AlertMailToAddress", True), _
                 "Diagnostics.LogToDB failed bcoz of :" & exp.Message, exp.StackTrace)
             Exit Sub
+        Finally
+            If Not q Is Nothing Then q.Close()
         End Try
     End Sub
 
@@ -281,9 +285,9 @@ Public Class Diagnostics
     ''' </header>
     ''' ----------------------------------------------------------------------------------------
     Public Shared Sub Notify(ByVal notifyEmail As String, ByVal msgSubject As String, ByVal msgBody As String, ByVal msgBodyEncoding As String, ByVal isMsgBodyHtml As Boolean, ByVal appName As String)
-        Dim mail As SmtpClient
+        Dim mail As SmtpClient = Nothing
         Dim emailFrom As MailAddress
-        Dim mailmsg As MailMessage
+        Dim mailmsg As MailMessage = Nothing
         Dim emailTo As MailAddress
         Try
             ' This is the recommended way by MS to send emails programmatically
@@ -307,6 +311,9 @@ Public Class Diagnostics
 
             b.Log()
             Exit Sub
+        Finally
+            If Not mailmsg Is Nothing Then mailmsg.Dispose()
+            If Not mail Is Nothing Then mail.Dispose()
         End Try
     End Sub
 
@@ -436,17 +443,17 @@ Public Class Diagnostics
                              ByVal isMsgBodyHtml As Boolean, _
                              ByVal appName As String, _
                              ByVal attachmentFilePath As String)
-        Dim mail As SmtpClient
+        Dim mail As SmtpClient = Nothing
         Dim emailFromAddress As MailAddress
-        Dim mailmsg As MailMessage
-        Dim emailToAddress As MailAddress
+        Dim mailmsg As MailMessage = Nothing
         Dim attachment As Attachment
 
         Try
             ' This is the recommended way by MS to send emails programmatically
             emailFromAddress = New MailAddress(emailFrom)
-            emailToAddress = New MailAddress(emailTo)
-            mailmsg = New MailMessage(emailFromAddress, emailToAddress)
+            mailmsg = New MailMessage()
+            mailmsg.From = emailFromAddress
+            mailmsg.To.Add(emailTo.Replace(";", ","))
             mail = New SmtpClient(GetInstance().GetSetting("Common.CyvoniaSMTPServer", True))
             mailmsg.Subject = msgSubject
             mailmsg.Body = msgBody
@@ -471,6 +478,10 @@ Public Class Diagnostics
 
             b.Log()
             Exit Sub
+        Finally
+            ' Disposing the message closes its attachment file.
+            If Not mailmsg Is Nothing Then mailmsg.Dispose()
+            If Not mail Is Nothing Then mail.Dispose()
         End Try
     End Sub
 
@@ -517,14 +528,11 @@ Public Class Diagnostics
     ''' ----------------------------------------------------------------------------------------
     Public Shared Sub Notify(ByVal emailFrom As String, ByVal emailToSeparatedByComma As String, ByVal msgSubject As String, ByVal msgBody As String, ByVal appName As String)
         Try
-            Dim mail As SmtpClient
-            Dim mailmsg As MailMessage
-
             ' This is the recommended way by MS to send emails programmatically
-            mailmsg = New MailMessage(emailFrom, emailToSeparatedByComma, msgSubject, msgBody)
-
-            mail = New SmtpClient(GetInstance().GetSetting("Common.CyvoniaSMTPServer", True))
-            mail.Send(mailmsg)
+            Using mailmsg As New MailMessage(emailFrom, emailToSeparatedByComma, msgSubject, msgBody), _
+                    mail As New SmtpClient(GetInstance().GetSetting("Common.CyvoniaSMTPServer", True))
+                mail.Send(mailmsg)
+            End Using
 
         Catch exp As Exception
             Dim b As New BMException(BMException.exType.CriticalServerError, _

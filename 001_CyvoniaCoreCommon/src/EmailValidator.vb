@@ -43,9 +43,9 @@ Public Class EmailValidator
                 Return EValidationStatus.InvalidSyntax
             End If
 
-            ' Guarantees at least one character on each side of an @, so the split below always
-            ' has an element at index 1.
-            If Not Regex.IsMatch(emailAddress, "^(.+)@(.+)$") Then
+            ' Guarantees exactly one @ with at least one character on each side, so the split below
+            ' gives the user part and the whole domain part.
+            If Not Regex.IsMatch(emailAddress, "^([^@]+)@([^@]+)$") Then
                 ' Ensure nothing weired is happening 
                 Return EValidationStatus.InvalidSyntax
             End If
@@ -160,6 +160,10 @@ Public Class EmailValidator
             userPartArr = userPart.Split(New Char() {"."c})
 
             For i As Integer = 0 To userPartArr.Length - 1 ' Btw for something which is qouted in the user part the use has to define the User Name checking routine!!
+                ' An empty label comes from a leading, trailing or doubled period.
+                If userPartArr(i) = "" Then
+                    Return False
+                End If
                 ' One bad character in any period-separated label rejects the whole user part.
                 If Regex.IsMatch(userPartArr(i), sEx) Then
                     Return False

@@ -54,13 +54,16 @@ Public Class JobsSetupUtil
             Dim sMessageContents As StringCollection = ConvertToStrCollection(nUserNumber, userLogin, customer, datashare, jobinfo, machName, appName, serverURL)
 
 
-            ' ConvertToStrCollection returns Nothing when it fails, after logging its own error.
+            ' ConvertToStrCollection returns Nothing when it fails, after logging its own error;
+            ' then nothing is sent.
             If Not IsNothing(sMessageContents) Then
                 For i = 0 To sMessageContents.Count - 1
                     ' Every line, including the last, ends in CRLF, the same line ending that
                     ' WriteLine gives in the job file on Windows.
                     sMessageData += sMessageContents(i) & vbCrLf
                 Next
+            Else
+                Return False
             End If
 
             msg.Body = sMessageData
@@ -128,10 +131,13 @@ Public Class JobsSetupUtil
         Try
             sMessageContents = ConvertToStrCollection(nUserNumber, userLogin, customer, datashare, jobinfo, machName, appName, serverURL)
 
+            ' Nothing means the directives failed and were logged, as in the overload below.
             If Not IsNothing(sMessageContents) Then
                 For i = 0 To sMessageContents.Count - 1
                     sw.WriteLine(sMessageContents(i))
                 Next
+            Else
+                Return False
             End If
         Catch ex As Exception
             err = New BMException(BMException.exType.LikelyBug, appName, "CreateJobScheduleFile failed bcoz:" & ex.Message, ex.StackTrace, "", Nothing, "", "")

@@ -8,7 +8,7 @@ Public Class SplListRequest
     Public QDatashareNo As String
     Public QUserID As String
     Public QListDesc As String
-    Public Function [ToString]() As String
+    Public Overrides Function ToString() As String
         ' Fields are joined with ';' and Nothing becomes empty, so a field containing ';'
         ' makes the text ambiguous.
         Return QFilePath & ";" & QCustomerNo & ";" & QDatashareNo & ";" & QUserID & ";" & QListDesc

@@ -500,6 +500,8 @@ Public Class Util
             compare = CompareInfo.GetCompareInfo(CultureInfo.CurrentCulture.LCID)
             pos1 = compare.IndexOf(html, "charset=", CompareOptions.IgnoreCase)
             If pos1 > -1 Then
+                ' An HTML5 tag quotes the value right after the equals sign: charset="utf-8".
+                If html.Substring(pos1 + 8).StartsWith("""") Then pos1 += 1
 
                 pos2 = compare.IndexOf(html, """", pos1 + 8, CompareOptions.IgnoreCase)
                 If pos2 > -1 Then
@@ -750,10 +752,13 @@ Public Class Util
 
     Public Shared Function StringReplace(ByVal strExpression As String, ByVal strSearch As String, ByVal strReplace As String, ByVal mode As StringRepaceMode) As String
         Try
+            ' The search and the replacement are plain text, not a pattern and substitutions.
             If mode = StringRepaceMode.CaseInsensitive Then
                 strSearch = GetCaseInsensitiveSearch(strSearch)
+            Else
+                strSearch = Regex.Escape(strSearch)
             End If
-            Return Regex.Replace(strExpression, strSearch, strReplace)
+            Return Regex.Replace(strExpression, strSearch, strReplace.Replace("$", "$$"))
         Catch ex As System.Exception
             Throw New BMException(BMException.exType.LikelyBug, ex.Message, ex.Source, "", "", 0, "", "")
         End Try
@@ -770,7 +775,7 @@ Public Class Util
                 chl = Char.ToLower(ch)
                 chu = Char.ToUpper(ch)
                 If chu = chl Then
-                    regExpr += ch
+                    regExpr += Regex.Escape(ch)
                 Else
                     regExpr = regExpr & "[" & chl & chu & "]"
                 End If
@@ -856,12 +861,12 @@ Public Class Util
 
             Dim mailFrom As New MailAddress(emailFrom)
             Dim mailTo As New MailAddress(emailTo)
-            Dim mailMsg As New MailMessage(mailFrom, mailTo)
-            Dim smtpClient As New SmtpClient(Reader.GetInstance.GetSetting("Common.CyvoniaSMTPServer", True))
+            Using mailMsg As New MailMessage(mailFrom, mailTo), smtpClient As New SmtpClient(Reader.GetInstance.GetSetting("Common.CyvoniaSMTPServer", True))
 
-            mailMsg.Subject = msgSubject
-            mailMsg.Body = msgBody
-            smtpClient.Send(mailMsg)
+                mailMsg.Subject = msgSubject
+                mailMsg.Body = msgBody
+                smtpClient.Send(mailMsg)
+            End Using
 
         Catch ex As System.Exception
             Dim bmEx As New BMException(BMException.exType.Application, appname, "Unable to send Notification email to " & emailTo & vbCrLf & "with content " & msgBody & "bcoz: " & ex.Message, ex.StackTrace, "", 0, "", "")
@@ -1051,7 +1056,7 @@ Public Class Util
             End If
             i = CLng(s)
             If i >= 1679616 Then
-                ret += Mid("0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZ", i \ 1679616 + 1, 1)
+                ret += ConvertBase10To36(CStr(i \ 1679616)).TrimStart("0"c)
                 i = i Mod 1679616
             End If
             ret += Mid("0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZ", i \ 46656 + 1, 1)
@@ -1123,14 +1128,16 @@ Public Class Util
 
         Dim ar() As String
 
-        Dim d As String = Util.Base64(code, True)
+        Dim d As String
 
         Dim s As String
         Try
+            d = Util.Base64(code, True)
+            ' Only an encrypted key is accepted: plain base64 of the numbers could be made by anyone.
             If d.StartsWith("1_") Then
                 s = Cryptography.DecryptUserInfo(d.Substring(2))
             Else
-                s = d
+                Return False
             End If
 
             ar = s.Split(Chr(9))
@@ -1218,7 +1225,7 @@ Public Class Util
 
         Dim s As String = requestUrlLocalPath
         Dim pos As Integer = s.LastIndexOf("/")
-        If pos > 0 Then
+        If pos > -1 Then
             s = s.Substring(pos + 1, s.Length - (pos + 1))
         End If
 
