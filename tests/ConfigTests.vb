@@ -61,10 +61,50 @@ Public Class ConfigTests
 
             MachineConfig.Lay("Common.CyvoniaSMTPServer", "mail.changed")
             Assert.Equal("mail.changed", Config.GetSetting("Common.CyvoniaSMTPServer"))
+
+            ' A file that breaks the schema (an add element without its key) is not loaded.
+            File.WriteAllText("cyvonia.config", "<c:configuration xmlns:c=""http://www.cyvonia.com""><configdata><name key=""machine"">" & _
+                "<add key=""Common.CyvoniaSMTPServer"" value=""mail.bad"" /><add kee=""Common.LogFileName"" value=""x.log"" /></name></configdata></c:configuration>")
+            Assert.Equal("mail.changed", MachineConfig.WaitFor("Common.CyvoniaSMTPServer", "mail.bad", 3))
         Finally
             MachineConfig.Remove()
         End Try
         Assert.Equal("localhost", Config.GetSetting("Common.CyvoniaSMTPServer"))
+    End Sub
+
+    ''' <summary>
+    ''' Calls GetInstance twice in a new domain whose program settings name this global folder, and
+    ''' returns what each call gave: the SMTP setting, or the exception's type.
+    ''' </summary>
+    Private Shared Function TwoLoadsInADomain(ByVal globalPath As String) As String
+        Dim settings As String = Path.GetTempFileName()
+        File.WriteAllText(settings, "<configuration><appSettings><add key=""Config.ConfigXSDFilePath"" value=""config"" />" & _
+            "<add key=""Config.GlobalFilePath"" value=""" & globalPath & """ /><add key=""Config.MachineFilePath"" value=""."" /></appSettings></configuration>")
+        Dim domain As AppDomain = AppDomain.CreateDomain("reader", Nothing, New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = settings})
+        Try
+            domain.DoCallBack(AddressOf LoadTwice)
+            Return CStr(domain.GetData("loads"))
+        Finally
+            AppDomain.Unload(domain)
+        End Try
+    End Function
+
+    Private Shared Sub LoadTwice()
+        Dim loads As New List(Of String)
+        For i As Integer = 1 To 2
+            Try
+                loads.Add(Reader.GetInstance().GetSetting("Common.CyvoniaSMTPServer"))
+            Catch ex As Exception
+                loads.Add(ex.GetType.Name)
+            End Try
+        Next
+        AppDomain.CurrentDomain.SetData("loads", String.Join(",", loads))
+    End Sub
+
+    <Fact>
+    Public Sub AFailedLoadIsTriedAgainByTheNextCall()
+        Assert.Equal("localhost,localhost", TwoLoadsInADomain("config"))
+        Assert.Equal("ArgumentException,ArgumentException", TwoLoadsInADomain(""))
     End Sub
 
     <Fact>

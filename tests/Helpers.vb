@@ -105,9 +105,9 @@ Friend Module MachineConfig
         WaitFor("Machine.Stamp", Nothing)
     End Sub
 
-    Function WaitFor(ByVal key As String, ByVal expected As String) As String
+    Function WaitFor(ByVal key As String, ByVal expected As String, Optional ByVal seconds As Integer = 20) As String
         Dim config = Cyvonia.Core.Config.Reader.GetInstance()
-        Dim deadline As Date = Now.AddSeconds(20)
+        Dim deadline As Date = Now.AddSeconds(seconds)
         While config.GetSetting(key) <> expected And Now < deadline
             Threading.Thread.Sleep(100)
         End While

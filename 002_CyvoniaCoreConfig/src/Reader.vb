@@ -89,13 +89,16 @@ Imports System.Collections.Specialized
     ' for the entire process using the Singleton Pattern
 
     Public Shared Function GetInstance() As Reader
-        If m_theObject Is Nothing Then
-            m_theObject = New Reader 'create a reader instance 
-            m_theObject.Load() 'read-in config
-            ' A failed load leaves no instance, so the next call builds and loads again; callers
-            ' must handle a Nothing result.
-            If Not m_initialized Then m_theObject = Nothing
-        End If
+        ' One thread at a time, so only one reader is ever built and loaded.
+        SyncLock (GetType(Reader))
+            If m_theObject Is Nothing Then
+                Dim newReader As New Reader 'create a reader instance 
+                newReader.Load() 'read-in config
+                ' A failed or thrown load leaves no instance, so the next call builds and loads
+                ' again; callers must handle a Nothing result.
+                If m_initialized Then m_theObject = newReader
+            End If
+        End SyncLock
         Return m_theObject
     End Function
 
@@ -135,13 +138,16 @@ Imports System.Collections.Specialized
             m_globalConfigWatcher.EnableRaisingEvents = True
             AddHandler m_globalConfigWatcher.Changed, New FileSystemEventHandler(AddressOf OnFileChanged)
 
-            m_machineConfigWatcher.Path = m_machineConfigFilePath
-            m_machineConfigWatcher.Filter = ConfigFileName
-            m_machineConfigWatcher.NotifyFilter = (IO.NotifyFilters.FileName Or IO.NotifyFilters.LastWrite Or IO.NotifyFilters.CreationTime)
-            m_machineConfigWatcher.EnableRaisingEvents = True
-            AddHandler m_machineConfigWatcher.Created, New FileSystemEventHandler(AddressOf OnFileCreated)
-            AddHandler m_machineConfigWatcher.Changed, New FileSystemEventHandler(AddressOf OnFileChanged)
-            AddHandler m_machineConfigWatcher.Deleted, New FileSystemEventHandler(AddressOf OnFileDeleted)
+            ' An empty machine path names no folder to watch.
+            If m_machineConfigFilePath <> "" Then
+                m_machineConfigWatcher.Path = m_machineConfigFilePath
+                m_machineConfigWatcher.Filter = ConfigFileName
+                m_machineConfigWatcher.NotifyFilter = (IO.NotifyFilters.FileName Or IO.NotifyFilters.LastWrite Or IO.NotifyFilters.CreationTime)
+                m_machineConfigWatcher.EnableRaisingEvents = True
+                AddHandler m_machineConfigWatcher.Created, New FileSystemEventHandler(AddressOf OnFileCreated)
+                AddHandler m_machineConfigWatcher.Changed, New FileSystemEventHandler(AddressOf OnFileChanged)
+                AddHandler m_machineConfigWatcher.Deleted, New FileSystemEventHandler(AddressOf OnFileDeleted)
+            End If
 
             m_initialized = True
 
@@ -176,9 +182,10 @@ Imports System.Collections.Specialized
         Dim myKey As String
 
         myKey = key
-        ' The trailing "." makes "Common" match "Common.X" but not "CommonX". The key is used as a
-        ' regular expression, so its characters keep their regex meaning.
+        ' The trailing "." makes "Common" match "Common.X" but not "CommonX". The key is matched
+        ' as plain text.
         If Not myKey.EndsWith(".") Then myKey = myKey & "."
+        myKey = Regex.Escape(myKey)
 
         thisKeys = m_theConfig.Keys
         thisEnum = thisKeys.GetEnumerator
@@ -369,14 +376,15 @@ Imports System.Collections.Specialized
             settings.XmlResolver = Nothing
 
             settings.ValidationType = ValidationType.Schema
+            settings.Schemas.Add(Nothing, Path.Combine(m_configXSDFilePath, "configuration.xsd"))
+            ' Set up validation event handler
+            AddHandler settings.ValidationEventHandler, New System.Xml.Schema.ValidationEventHandler(AddressOf OnValidationError)
             cnfgStream = XmlReader.Create(sr, settings)
 
             ' Load the XmlDocument with the validating reader
             xmlConfigDoc.DataSet.ReadXmlSchema(Path.Combine(m_configXSDFilePath, "configuration.xsd"))
             xmlConfigDoc.Load(cnfgStream)
 
-            ' Set up validation event handler
-            AddHandler settings.ValidationEventHandler, New System.Xml.Schema.ValidationEventHandler(AddressOf OnValidationError)
             'The reader returns true when Read() is successful.
             While cnfgStream.Read()
             End While
@@ -411,10 +419,10 @@ Imports System.Collections.Specialized
     End Function
 
     Private Sub OnValidationError(ByVal sender As Object, ByVal args As ValidationEventArgs)
-        ' A validation error only marks the reader uninitialized and logs; it does not stop the
-        ' load.
-        m_initialized = False
+        ' A validation error is logged and fails the file's load: a first load then leaves the
+        ' reader uninitialized, and a reload keeps the last good settings.
         Console.WriteLine(vbCrLf + vbTab + "Validation error: " + args.Message)
+        Throw args.Exception
     End Sub
 
     ''' <summary>
@@ -451,9 +459,8 @@ Imports System.Collections.Specialized
         Dim reader As New NameValueCollection
 
         If Construct(reader) Then
+            ' The old collection is left as it is for readers still using it.
             SyncLock (GetType(Reader))
-                m_theConfig.Clear()
-                m_theConfig = Nothing
                 m_theConfig = reader
             End SyncLock
         End If
@@ -472,16 +479,18 @@ Imports System.Collections.Specialized
 
     Private Sub sendMail(ByVal ex As Exception)
         ' Alert settings come from the built-in defaults, not the loaded files, so an alert can
-        ' still be sent when the files are what failed. If sending throws, that exception leaves
-        ' the catch block that called this.
-        Dim from As New MailAddress(m_theDefaults("Common.AlertMailFromAddress"))
-        Dim [to] As New MailAddress(m_theDefaults("Common.AlertMailToAddress"))
-        Dim mailmsg As New MailMessage(from, [to])
-        Dim smtp As New SmtpClient(m_theDefaults("Common.CyvoniaSMTPServer"))
-
-        mailmsg.Subject = "ALERT! Host: " + Dns.GetHostName() + " Cyvonia.Core.Config Component is unable to initialize itself"
-        mailmsg.Body = "Error: " & ex.Message + ControlChars.CrLf + "Source: " + ex.Source + ControlChars.CrLf + "StackTrace: " + ex.StackTrace + ControlChars.CrLf
-        smtp.Send(mailmsg)
+        ' still be sent when the files are what failed. An alert that can't be sent is dropped,
+        ' so nothing leaves the catch block that called this.
+        Try
+            Dim from As New MailAddress(m_theDefaults("Common.AlertMailFromAddress"))
+            Dim [to] As New MailAddress(m_theDefaults("Common.AlertMailToAddress"))
+            Using mailmsg As New MailMessage(from, [to]), smtp As New SmtpClient(m_theDefaults("Common.CyvoniaSMTPServer"))
+                mailmsg.Subject = "ALERT! Host: " + Dns.GetHostName() + " Cyvonia.Core.Config Component is unable to initialize itself"
+                mailmsg.Body = "Error: " & ex.Message + ControlChars.CrLf + "Source: " + ex.Source + ControlChars.CrLf + "StackTrace: " + ex.StackTrace + ControlChars.CrLf
+                smtp.Send(mailmsg)
+            End Using
+        Catch
+        End Try
     End Sub
 
     Private Sub LoadDefaults()
