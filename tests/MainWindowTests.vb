@@ -68,6 +68,29 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub SaveKeepsTheStoredValuesThatTheDialogCouldNotRead()
+        Fresh("<outlook")
+        Dim s = TalriNex.My.MySettings.Default
+        s.SelectedFolders = New Specialized.StringCollection From {"STORE1"}
+        s.Save()
+        ' The Outlook data can't be read, so the folders are not listed; the error is shown.
+        Dim dlg As New frmSettings
+        WithDialog(Of Form)(AddressOf dlg.Show, Sub(box) box.Close())
+        Assert.Equal(0, dlg.clbFolders.Items.Count)
+        ' A transfer amount too large for a number is shown, and nothing is kept.
+        dlg.txtServiceKey.Text = "key-2"
+        dlg.txtMaxTransferAmount.Text = "99999999999"
+        WithDialog(Of Form)(AddressOf dlg.btnSave.PerformClick, Sub(box) box.Close())
+        Assert.True(dlg.Visible)
+        Assert.Equal("", s.ServiceKey)
+        dlg.txtMaxTransferAmount.Text = "9"
+        dlg.btnSave.PerformClick()
+        Assert.Equal("key-2", s.ServiceKey)
+        Assert.Equal({"STORE1"}, s.SelectedFolders.Cast(Of String))
+        dlg.Close()
+    End Sub
+
+    <Fact>
     Public Sub SettingsResetButtonsTransferBoxAndModeSwitch()
         Fresh()
         Dim dlg As New frmSettings

@@ -33,7 +33,7 @@ Friend Module Ui
         Dim failure As Exception = Nothing
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
-                                       If TypeOf f Is T AndAlso f.Visible Then
+                                       If TypeOf f Is T AndAlso f.Visible AndAlso f.Modal Then
                                            timer.Stop()
                                            Try
                                                answer(CType(f, T))

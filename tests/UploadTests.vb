@@ -48,6 +48,20 @@ Public Class UploadTests
     End Sub
 
     <Fact>
+    Public Sub ALoadAfterAFailedOneOnTheSameInstanceReadsTheContacts()
+        Fresh("<outlook><folder name='Personal Folders' entryid='STORE1'><folder name='Contacts' type='olContactItem'>" & Sync.Contact("C1", "ann@example.com", "Ann") & "</folder></folder></outlook>")
+        Dim bo As New TalriNex.OutlookBO
+        Dim contacts As New DataTable
+        For Each column As String In {"Categories", "EntryID", "Source", "FolderName", "LastModificationTime", "Email1Address"}
+            contacts.Columns.Add(column)
+        Next
+        Dim fields As New Specialized.StringCollection From {"Email1Address"}
+        Assert.False(bo.LoadNewAndChangedContacts(New Specialized.StringCollection, #1/1/1970#, fields, False, True, contacts, New Specialized.StringDictionary))
+        Assert.True(bo.LoadNewAndChangedContacts(New Specialized.StringCollection From {"STORE1"}, #1/1/1970#, fields, False, True, contacts, New Specialized.StringDictionary))
+        Assert.Equal({"ann@example.com"}, contacts.Rows.Cast(Of DataRow).Select(Function(r) r("Email1Address")))
+    End Sub
+
+    <Fact>
     Public Sub MoreContactsThanOneBatchAreAllSent()
         Dim contacts As String = String.Concat(Enumerable.Range(1, 7).Select(Function(i) Sync.Contact("C" & i, "p" & i & "@example.com", "P" & i)))
         Using sync As New Sync(contacts)

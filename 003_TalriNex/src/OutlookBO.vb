@@ -173,6 +173,8 @@ Public Class OutlookBO
 
         Try
             _active = True
+            ' A stop or error of an earlier load on this instance does not end this one.
+            _stop_proc = False
             If selectedFolders Is Nothing OrElse selectedFolders.Count = 0 Then
                 ErrorMessage = "No folders selected,  Please go to the 'Settings' dialog to select folders to sync."
                 Return False
@@ -565,6 +567,7 @@ Public Class OutlookBO
                     End If
                 End If
             End If
+            Return True
         Catch ex As Exception
             ' A message containing 0x80004005 is treated as Outlook refusing programmatic access.
             ' That sets ErrorMessage and stops the run; any other failure only warns and skips

@@ -433,6 +433,7 @@ Public Class frmMain
                     ' are consumed.
                     pbStatus.Maximum = total_records
                     pbStatus.Value = total_records
+                    first_time = False
                 End If
 
                 If Not xResultDS Is Nothing Then
@@ -498,6 +499,7 @@ Public Class frmMain
                     pbStatus.Minimum = 0
                     pbStatus.Maximum = total_records
                     pbStatus.Value = total_records
+                    first_time = False
                 End If
 
                 'Process the changes
@@ -584,10 +586,10 @@ Public Class frmMain
 
                 If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sStubject, sSubject, oEventTime) Then
                     ' A failed journal item does not stop the loop. The row is still marked
-                    ' consumed, and the form's ErrorMessage at that moment is stored with it.
+                    ' consumed, and the Outlook error is stored with it.
                     newRow("process_error") = ""
                 Else
-                    newRow("process_error") = ErrorMessage
+                    newRow("process_error") = _olBO.ErrorMessage
                 End If
 
                 ' Put this resluts into the consumed resultes and clear out what i put in
@@ -627,7 +629,7 @@ Public Class frmMain
                 If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sStubject, sSubject, oEventTime) Then
                     newRow("process_error") = ""
                 Else
-                    newRow("process_error") = ErrorMessage
+                    newRow("process_error") = _olBO.ErrorMessage
                 End If
 
                 ' Put this resluts into the consumed resultes and clear out what i put in
@@ -664,7 +666,7 @@ Public Class frmMain
                 If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sStubject, sSubject, oEventTime) Then
                     newRow("process_error") = ""
                 Else
-                    newRow("process_error") = ErrorMessage
+                    newRow("process_error") = _olBO.ErrorMessage
                 End If
 
                 ' Put this resluts into the consumed resultes and clear out what i put in
@@ -700,7 +702,7 @@ Public Class frmMain
                 If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sStubject, sSubject, oEventTime) Then
                     newRow("process_error") = ""
                 Else
-                    newRow("process_error") = ErrorMessage
+                    newRow("process_error") = _olBO.ErrorMessage
                 End If
 
                 ' Put this resluts into the consumed resultes and clear out what i put in

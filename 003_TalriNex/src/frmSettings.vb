@@ -80,17 +80,25 @@ Public Class frmSettings
         End If
 
 
-        My.Settings.LastUploadTime = CDate(txtLastUploadTime.Text)
-        My.Settings.LastDownloadTime = CDate(txtLastDownloadTime.Text)
-        My.Settings.MaxTransferAmount = CInt(txtMaxTransferAmount.Text)
+        Try
+            My.Settings.LastUploadTime = CDate(txtLastUploadTime.Text)
+            My.Settings.LastDownloadTime = CDate(txtLastDownloadTime.Text)
+            My.Settings.MaxTransferAmount = CInt(txtMaxTransferAmount.Text)
+        Catch ex As Exception
+            ' A value that can't be read, such as a number too large, leaves the settings as last
+            ' saved and the dialog open.
+            My.Settings.Reload()
+            MsgBox("Save: " & ex.Message)
+            Exit Sub
+        End Try
 
         ' The stored selection is rebuilt from the listed items only. A stored folder that is not
-        ' listed in the box is dropped.
+        ' listed in the box is dropped; with no folders listed (they could not be read) it stays.
         Dim folders As New StringCollection
         For Each f As CheckListItem In clbFolders.CheckedItems
             folders.Add(f.Value)
         Next
-        My.Settings.SelectedFolders = folders
+        If clbFolders.Items.Count > 0 Then My.Settings.SelectedFolders = folders
 
         Dim fields As New StringCollection
         For Each f As CheckListItem In clbFields.CheckedItems
