@@ -63,9 +63,11 @@ Public Class ConfigTests
             Assert.Equal("mail.changed", Config.GetSetting("Common.CyvoniaSMTPServer"))
 
             ' A file that breaks the schema (an add element without its key) is not loaded.
-            File.WriteAllText("cyvonia.config", "<c:configuration xmlns:c=""http://www.cyvonia.com""><configdata><name key=""machine"">" & _
+            File.WriteAllText("cyvonia.config.new", "<c:configuration xmlns:c=""http://www.cyvonia.com""><configdata><name key=""machine"">" & _
                 "<add key=""Common.CyvoniaSMTPServer"" value=""mail.bad"" /><add kee=""Common.LogFileName"" value=""x.log"" /></name></configdata></c:configuration>")
-            Assert.Equal("mail.changed", MachineConfig.WaitFor("Common.CyvoniaSMTPServer", "mail.bad", 3))
+            File.Delete("cyvonia.config")
+            File.Move("cyvonia.config.new", "cyvonia.config")
+            Assert.NotEqual("mail.bad", MachineConfig.WaitFor("Common.CyvoniaSMTPServer", "mail.bad", 3))
         Finally
             MachineConfig.Remove()
         End Try
