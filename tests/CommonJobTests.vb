@@ -215,7 +215,7 @@ Public Class JobFiles
         Assert.Equal("", File.ReadAllText(Directory.GetFiles(dir).Single))
         Assert.False(JobsSetupUtil.QueueJobScheduleFile(42, "ann", "1234", "7", job, "WEB1", ".\private$\jobs", "Blast", "http://web1/"))
         Assert.Empty(Queues.Received(queue, "private$", "jobs"))
-        Assert.All(Queues.Received(queue, "private$", "logit_db"), Sub(m) Assert.Contains("ConvertToStrCollection failed for customer: 00001234 Datashare: 0007", m.Value))
+        Assert.Equal(2, Queues.Received(queue, "private$", "logit_db").Count(Function(m) m.Value.Contains("ConvertToStrCollection failed for customer: 00001234 Datashare: 0007")))
     End Sub
 End Class
 
