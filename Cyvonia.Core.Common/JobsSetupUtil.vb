@@ -232,7 +232,6 @@ Public Class JobsSetupUtil
         Dim sBoName As String
         Dim Msgqueue As MessageQueue = Nothing
         Dim msg As Message
-        Dim boParams(6) As String
 
         Try
             If priority < 0 Then
@@ -247,18 +246,11 @@ Public Class JobsSetupUtil
 
             'creating the MSMQ label for this job
             sBoName = Cyvonia.Core.Config.Reader.GetInstance().GetSetting("BusinessObjects.Spl.TxFax.BOName", False, "TxFax.TxFaxBO")
-            boParams(0) = sBoName
-            boParams(1) = "|"
-            boParams(2) = customer
-            boParams(3) = "|"
-            boParams(4) = datashare
-            boParams(5) = "|"
-            boParams(6) = sJobKeys
             ' The label layout is BOName|customer|datashare|user;login;machine;app;url, for
             ' example "TxFax.TxFaxBO|1234|7|42;login;WEB1;app;url". Customer and datashare are not
             ' padded here. The values must not contain "|" or ";", since those characters separate
             ' the fields.
-            sMsgLabel = String.Concat(boParams)
+            sMsgLabel = sBoName & "|" & customer & "|" & datashare & "|" & sJobKeys
 
             Msgqueue = New MessageQueue
             Msgqueue.Path = queuePath
@@ -302,7 +294,6 @@ Public Class JobsSetupUtil
         Dim sBoName As String
         Dim Msgqueue As MessageQueue = Nothing
         Dim msg As Message
-        Dim boParams(6) As String
 
         Try
             If priority < 0 Then
@@ -317,14 +308,7 @@ Public Class JobsSetupUtil
 
             'creating the MSMQ label for this job
             sBoName = Cyvonia.Core.Config.Reader.GetInstance().GetSetting("BusinessObjects.Spl.DCJobEngine.BOName", False, "DCJobEngine.DCJobBO")
-            boParams(0) = sBoName
-            boParams(1) = "|"
-            boParams(2) = customer
-            boParams(3) = "|"
-            boParams(4) = datashare
-            boParams(5) = "|"
-            boParams(6) = sJobKeys
-            sMsgLabel = String.Concat(boParams)
+            sMsgLabel = sBoName & "|" & customer & "|" & datashare & "|" & sJobKeys
 
             Msgqueue = New MessageQueue
             Msgqueue.Path = queuePath
@@ -413,26 +397,24 @@ Public Class JobsSetupUtil
         Try
             'mapping the schedule job attributes
             Select Case job.JobType
-                Case 1 'Email job
+                Case eJobType.Email
                     sJobKind = Core.Config.Reader.GetInstance().GetSetting("Common.JobKind.Email", True, "email")
-                Case 2 'Combo job
+                Case eJobType.Combo
                     sJobKind = Core.Config.Reader.GetInstance().GetSetting("Common.JobKind.Combo", True, "combo")
-                Case 0
-                    'Fax job
+                Case eJobType.Fax
                     sJobKind = Core.Config.Reader.GetInstance().GetSetting("Common.JobKind.Fax", True, "fax")
-                Case 3
-                    'Print job
+                Case eJobType.Print
                     sJobKind = Core.Config.Reader.GetInstance().GetSetting("Common.JobKind.Print", True, "print")
             End Select
 
             sJsContents.Add("$job_kind " & sJobKind)
 
             Select Case job.JobClass
-                Case 0 'Broadcast email
+                Case eJobClass.Broadcast
                     sJobClass = Core.Config.Reader.GetInstance().GetSetting("Common.JobClass.Broadcast", True, "broadcast")
-                Case 2 'Dynamic
+                Case eJobClass.Dynamic
                     sJobClass = Core.Config.Reader.GetInstance().GetSetting("Common.JobClass.Dynamic", True, "dynamic")
-                Case 1 'Transactional email
+                Case eJobClass.Transactional
                     sJobClass = Core.Config.Reader.GetInstance().GetSetting("Common.JobClass.Transactional", True, "transactional")
                 Case Else
                     sJobClass = Core.Config.Reader.GetInstance().GetSetting("Common.JobClass.Broadcast", True, "broadcast")
@@ -594,7 +576,7 @@ Public Class JobsSetupUtil
             End If
             sJsContents.Add(String.Format("$category {0}", s))
 
-            If job.JobType = 1 Or job.JobType = 2 Then
+            If job.JobType = eJobType.Email Or job.JobType = eJobType.Combo Then
                 If Not job.IsEmailTextDocNull Then
                     If job.EmailTextDoc <> "" Then
                         ' Only the base name is sent, so "C:\docs\promo.html" gives "promo". The
@@ -628,13 +610,13 @@ Public Class JobsSetupUtil
 
             ' This directive is written only for dynamic email jobs, and only when DCIssueRO is
             ' nonzero.
-            If job.JobType = 1 And job.JobClass = 2 Then
+            If job.JobType = eJobType.Email And job.JobClass = eJobClass.Dynamic Then
                 If job.DCIssueRO <> 0 Then
                     sJsContents.Add("$dc_issue_ro " & CStr(job.DCIssueRO))
                 End If
             End If
 
-            If job.JobType = 0 Or job.JobType = 2 Then
+            If job.JobType = eJobType.Fax Or job.JobType = eJobType.Combo Then
                 If Not job.IsFaxCoverNull Then
                     If job.FaxCover <> "" Then
                         sJsContents.Add(String.Format("$fax_cover {0}", job.FaxCover))
@@ -662,7 +644,7 @@ Public Class JobsSetupUtil
             ' The print fields are read with no null check. A DBNull in any of them throws on the
             ' typed row, and the Catch below turns that into a logged error and a Nothing result.
             ' $return_label_exists is always written for print jobs.
-            If job.JobType = 3 Then
+            If job.JobType = eJobType.Print Then
                 sJsContents.Add(String.Format("$print_document {0}", job.PrintDocument))
                 sJsContents.Add(String.Format("$print_format {0}", job.PrintFormat))
                 sJsContents.Add(String.Format("$print_ink {0}", job.PrintInk))
@@ -681,7 +663,7 @@ Public Class JobsSetupUtil
             End If
             sJsContents.Add(String.Format("$subject {0}", s))
 
-            If job.JobType = 1 Or job.JobType = 2 Then
+            If job.JobType = eJobType.Email Or job.JobType = eJobType.Combo Then
                 If job.IsReplyToEmailNull Then
                     s = ""
                 Else
@@ -697,7 +679,7 @@ Public Class JobsSetupUtil
             End If
             sJsContents.Add(String.Format("$confirm_email {0}", s))
 
-            If job.JobType = 1 Or job.JobType = 2 Then
+            If job.JobType = eJobType.Email Or job.JobType = eJobType.Combo Then
                 If job.IsProofEmailNull Then
                     s = ""
                 Else
@@ -732,7 +714,7 @@ Public Class JobsSetupUtil
                 End If
             End If
 
-            If job.JobType = 0 Then
+            If job.JobType = eJobType.Fax Then
                 s = "1"
                 ' A null value counts as activate now. Only an explicit False gives 0.
                 If job.IsTxActivateNowNull = False AndAlso job.TxActivateNow = False Then
@@ -741,7 +723,7 @@ Public Class JobsSetupUtil
                 sJsContents.Add(String.Format("$txactivatenow {0}", s))
             End If
 
-            If job.JobType = 1 Or job.JobType = 2 Then
+            If job.JobType = eJobType.Email Or job.JobType = eJobType.Combo Then
                 If Not job.IsUseForwardToFriendLinkNull Then
                     If job.UseForwardToFriendLink Then
                         sJsContents.Add("$addforwardlink")
@@ -843,7 +825,7 @@ Public Class JobsSetupUtil
                 sJsContents.Add("$library_suppress " & s)
             Next
 
-            If job.JobType = 1 Or job.JobType = 2 Then
+            If job.JobType = eJobType.Email Or job.JobType = eJobType.Combo Then
                 For Each eao1 In jobinfo.EmailAddOns
 
                     ' Blank add-on entries are skipped.

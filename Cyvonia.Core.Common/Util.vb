@@ -1238,7 +1238,7 @@ Public Class Util
 
         Dim y As Control
         For Each y In p.Controls
-            If (String.Concat(y.ID, "") <> "") Then
+            If y.ID & "" <> "" Then
                 Debug.WriteLine(indent & y.ID)
             End If
             If y.ID <> id Then
