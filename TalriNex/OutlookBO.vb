@@ -226,18 +226,18 @@ Public Class OutlookBO
     End Function
 
     Public Function GetTopFolders(ByRef folderDict As Collections.Specialized.ListDictionary) As Boolean
-        Dim cpi As Integer
+        Dim contact_count As Integer
         Try
             For Each fldr As Outlook.MAPIFolder In _oNS.Folders
-                cpi = 0
+                contact_count = 0
                 For Each subfolder As Outlook.MAPIFolder In fldr.Folders
                     If subfolder.DefaultItemType = Outlook.OlItemType.olContactItem Then
-                        cpi += subfolder.Items.Count
+                        contact_count += subfolder.Items.Count
                     End If
                 Next
                 ' Keyed by EntryID, so a repeated ID overwrites the earlier entry. The count
                 ' covers only direct contact subfolders.
-                folderDict(fldr.EntryID) = fldr.Name & " (appx. " & cpi & " contacts)"
+                folderDict(fldr.EntryID) = fldr.Name & " (appx. " & contact_count & " contacts)"
             Next
             Return True
         Catch ex As Exception

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Public NotInheritable Class frmAbout
 
-    Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set the title of the form.
         Dim applicationTitle As String
         ' When the assembly has no Title, the assembly name without its extension is used.

@@ -1,10 +1,9 @@
 Public Class frmConflict
 
     ''' <summary>
-    ''' The Handles clause ties this to btnChooseNeither, not the Button2 name. Each button ends the
-    ''' dialog: Yes keeps Cyvonia's version, No the local one, Ignore neither.
+    ''' Each button ends the dialog: Yes keeps Cyvonia's version, No the local one, Ignore neither.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChooseNeither.Click
+    Private Sub btnChooseNeither_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChooseNeither.Click
         Me.DialogResult = DialogResult.Ignore
     End Sub
 

@@ -44,19 +44,19 @@ Public Class frmMain
         Set(ByVal Value As String)
             ' New entries go on top so the latest message is always visible. DoEvents repaints the
             ' form during the long synchronous sync and lets a Stop click be handled.
-            rtbStatus.Text = Now.ToString("hh:mm:ss") & " Error: " & Value & Chr(13) & Chr(10) & rtbStatus.Text
+            rtbStatus.Text = Now.ToString("hh:mm:ss") & " Error: " & Value & vbCrLf & rtbStatus.Text
             Application.DoEvents()
         End Set
     End Property
     Public WriteOnly Property PostWarning() As String
         Set(ByVal Value As String)
-            rtbStatus.Text = Now.ToString("hh:mm:ss") & " WARNING: " & Value & Chr(13) & Chr(10) & rtbStatus.Text
+            rtbStatus.Text = Now.ToString("hh:mm:ss") & " WARNING: " & Value & vbCrLf & rtbStatus.Text
             Application.DoEvents()
         End Set
     End Property
     Public WriteOnly Property PostStatus() As String
         Set(ByVal Value As String)
-            rtbStatus.Text = Now.ToString("hh:mm:ss") & ": " & Value & Chr(13) & Chr(10) & rtbStatus.Text
+            rtbStatus.Text = Now.ToString("hh:mm:ss") & ": " & Value & vbCrLf & rtbStatus.Text
             Application.DoEvents()
         End Set
     End Property
@@ -336,7 +336,7 @@ Public Class frmMain
         Dim new_row As DataRow
         Dim tmp_ds As DataSet
         Dim tmp_tbl As DataTable
-        Dim id_col As DataColumn
+        Dim contact_col As DataColumn
         Dim row_count As Integer
 
         Try
@@ -359,8 +359,8 @@ Public Class frmMain
             ' Move all my finds into my upload DataTable
             For Each tbl_row In _contactTbl.Rows
                 new_row = tmp_tbl.NewRow
-                For Each id_col In _contactTbl.Columns
-                    new_row(id_col.ColumnName) = tbl_row(id_col.ColumnName)
+                For Each contact_col In _contactTbl.Columns
+                    new_row(contact_col.ColumnName) = tbl_row(contact_col.ColumnName)
                 Next
                 tmp_tbl.Rows.Add(new_row)
                 tmp_ds.AcceptChanges()
@@ -560,8 +560,8 @@ Public Class frmMain
 #Region "Consume Results Handlers"
     Private Function ConsumeDeliveries(ByRef tbl As DataTable, ByRef consumedDS As DataSet) As Boolean
         Dim oRow As DataRow
-        Dim sSubject As String
-        Dim sStubject As String
+        Dim sBody As String
+        Dim sJournalSubject As String
 
         Try
             For Each oRow In tbl.Rows
@@ -572,19 +572,19 @@ Public Class frmMain
 
                 ' A "Sent" status is used alone. Any other status gets its description appended.
                 If oRow("status").ToString.Equals("Sent") Then
-                    sStubject = oRow("status").ToString
+                    sJournalSubject = oRow("status").ToString
                 Else
-                    sStubject = oRow("status") & ": " & oRow("status_description").ToString()
+                    sJournalSubject = oRow("status") & ": " & oRow("status_description").ToString()
                 End If
 
-                sSubject = oRow("view_doc_url").ToString()
+                sBody = oRow("view_doc_url").ToString()
 
                 ' The value is converted to Date directly. A null or non-date value throws, and
                 ' that ends the table with False. Rows added to the consumed table before it stay
                 ' there.
                 Dim oEventTime As Date = oRow("event_time")
 
-                If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sStubject, sSubject, oEventTime) Then
+                If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sJournalSubject, sBody, oEventTime) Then
                     ' A failed journal item does not stop the loop. The row is still marked
                     ' consumed, and the Outlook error is stored with it.
                     newRow("process_error") = ""
@@ -609,8 +609,8 @@ Public Class frmMain
     End Function
     Private Function ConsumeOpens(ByRef tbl As DataTable, ByRef consumedDS As DataSet) As Boolean
         Dim oRow As DataRow
-        Dim sStubject As String
-        Dim sSubject As String
+        Dim sJournalSubject As String
+        Dim sBody As String
 
         Try
             For Each oRow In tbl.Rows
@@ -619,14 +619,14 @@ Public Class frmMain
                 Dim newRow As DataRow = consumedDS.Tables("ConsumedResults").NewRow
                 newRow("id") = oRow("id")
 
-                sStubject = "Opened"
-                sSubject = oRow("view_doc_url").ToString()
+                sJournalSubject = "Opened"
+                sBody = oRow("view_doc_url").ToString()
 
                 ' Unlike the other handlers, this goes through a string, so the parse follows the
                 ' current culture.
                 Dim oEventTime As Date = oRow("event_time").ToString()
 
-                If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sStubject, sSubject, oEventTime) Then
+                If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sJournalSubject, sBody, oEventTime) Then
                     newRow("process_error") = ""
                 Else
                     newRow("process_error") = _olBO.ErrorMessage
@@ -649,7 +649,7 @@ Public Class frmMain
     End Function
     Private Function ConsumeClicks(ByRef tbl As DataTable, ByRef consumedDS As DataSet) As Boolean
         Dim oRow As DataRow
-        Dim sSubject As String
+        Dim sBody As String
 
         Try
             For Each oRow In tbl.Rows
@@ -658,12 +658,12 @@ Public Class frmMain
                 Dim newRow As DataRow = consumedDS.Tables("ConsumedResults").NewRow
                 newRow("id") = oRow("id")
 
-                Dim sStubject As String = "Clicked: " & oRow("click_details").ToString()
+                Dim sJournalSubject As String = "Clicked: " & oRow("click_details").ToString()
 
-                sSubject = oRow("view_doc_url").ToString()
+                sBody = oRow("view_doc_url").ToString()
                 Dim oEventTime As Date = oRow("event_time")
 
-                If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sStubject, sSubject, oEventTime) Then
+                If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sJournalSubject, sBody, oEventTime) Then
                     newRow("process_error") = ""
                 Else
                     newRow("process_error") = _olBO.ErrorMessage
@@ -686,7 +686,7 @@ Public Class frmMain
     End Function
     Private Function ConsumeUnsubscribes(ByRef tbl As DataTable, ByRef consumedDS As DataSet) As Boolean
         Dim oRow As DataRow
-        Dim sSubject As String
+        Dim sBody As String
 
         Try
             For Each oRow In tbl.Rows
@@ -695,11 +695,11 @@ Public Class frmMain
                 Dim newRow As DataRow = consumedDS.Tables("ConsumedResults").NewRow
                 newRow("id") = oRow("id")
 
-                Dim sStubject As String = "Unsubscribed"
-                sSubject = oRow("view_doc_url").ToString()
+                Dim sJournalSubject As String = "Unsubscribed"
+                sBody = oRow("view_doc_url").ToString()
 
                 Dim oEventTime As Date = oRow("event_time")
-                If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sStubject, sSubject, oEventTime) Then
+                If _olBO.CreateEmailJournalItem(oRow("entry_id").ToString, oRow("job_number").ToString, oRow("roster_ordinal").ToString, oRow("id").ToString, oRow("subject").ToString, sJournalSubject, sBody, oEventTime) Then
                     newRow("process_error") = ""
                 Else
                     newRow("process_error") = _olBO.ErrorMessage
@@ -864,20 +864,20 @@ Public Class frmMain
     Private Function InitializeConsumedResultsDataset() As DataSet
         Try
             InitializeConsumedResultsDataset = New DataSet
-            Dim xFoldersTbl As New DataTable
-            xFoldersTbl.TableName = "ConsumedResults"
+            Dim xConsumedTbl As New DataTable
+            xConsumedTbl.TableName = "ConsumedResults"
 
             'Create my id ordinal column
             Dim cCol As New DataColumn("record_ordinal", Type.GetType("System.Int32"))
             cCol.AutoIncrement = True
-            xFoldersTbl.Columns.Add(cCol)
+            xConsumedTbl.Columns.Add(cCol)
 
             ' Add the columns that I need
-            cCol = xFoldersTbl.Columns.Add("id", Type.GetType("System.Int32"))
-            cCol = xFoldersTbl.Columns.Add("process_error", Type.GetType("System.String"))
+            cCol = xConsumedTbl.Columns.Add("id", Type.GetType("System.Int32"))
+            cCol = xConsumedTbl.Columns.Add("process_error", Type.GetType("System.String"))
 
             ' Put the results table into the dataset
-            InitializeConsumedResultsDataset.Tables.Add(xFoldersTbl)
+            InitializeConsumedResultsDataset.Tables.Add(xConsumedTbl)
 
         Catch eh As Exception
             ErrorMessage = "InitializeConsumedResultsDataset: " & eh.Message
@@ -890,20 +890,20 @@ Public Class frmMain
     Private Function InitializeConsumedContactsDataset() As DataSet
         Try
             InitializeConsumedContactsDataset = New DataSet
-            Dim xFoldersTbl As New DataTable
-            xFoldersTbl.TableName = "ConsumedContacts"
+            Dim xConsumedTbl As New DataTable
+            xConsumedTbl.TableName = "ConsumedContacts"
 
             'Create my id ordinal column
             Dim cCol As New DataColumn("record_ordinal", Type.GetType("System.Int32"))
             cCol.AutoIncrement = True
-            xFoldersTbl.Columns.Add(cCol)
+            xConsumedTbl.Columns.Add(cCol)
 
             ' Add the columns that I need
-            cCol = xFoldersTbl.Columns.Add("email_address", Type.GetType("System.String"))
-            cCol = xFoldersTbl.Columns.Add("entry_id", Type.GetType("System.String"))
+            cCol = xConsumedTbl.Columns.Add("email_address", Type.GetType("System.String"))
+            cCol = xConsumedTbl.Columns.Add("entry_id", Type.GetType("System.String"))
 
             ' Put the contacts table into the dataset
-            InitializeConsumedContactsDataset.Tables.Add(xFoldersTbl)
+            InitializeConsumedContactsDataset.Tables.Add(xConsumedTbl)
 
         Catch eh As Exception
             ErrorMessage = "InitializeConsumedContactsDataset: " & eh.Message
@@ -1004,7 +1004,7 @@ Public Class frmMain
         For Each sStatus In rtbStatus.Lines
             ' Lines drops the line breaks, so CR LF is added back to each line for the clipboard
             ' text.
-            sTmp = sTmp & sStatus & Chr(13) & Chr(10)
+            sTmp = sTmp & sStatus & vbCrLf
         Next
         Clipboard.SetDataObject(sTmp)
     End Sub

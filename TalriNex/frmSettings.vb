@@ -121,17 +121,17 @@ Public Class frmSettings
 
 
     Private Sub LoadFolders()
-        Dim folderList As OutlookBO
+        Dim olBO As OutlookBO
         Dim folders As Specialized.ListDictionary
         Dim entry As DictionaryEntry
         Dim listEntry As CheckListItem
         Dim n As Integer
 
-        folderList = New OutlookBO
+        olBO = New OutlookBO
         Try
             folders = New Specialized.ListDictionary
-            If Not folderList.GetTopFolders(folders) Then
-                MsgBox(folderList.ErrorMessage)
+            If Not olBO.GetTopFolders(folders) Then
+                MsgBox(olBO.ErrorMessage)
                 Exit Sub
             End If
 
@@ -158,13 +158,13 @@ Public Class frmSettings
 
     End Sub
     Private Sub LoadFields()
-        Dim inFields As OutlookBO
+        Dim olBO As OutlookBO
         Dim fields As ArrayList
         Dim field As String
         Dim entry As CheckListItem
         Dim n As Integer
 
-        inFields = New OutlookBO
+        olBO = New OutlookBO
         Try
 
 
@@ -177,7 +177,7 @@ Public Class frmSettings
                 My.Settings.Save()
             End If
             clbFields.Items.Clear()
-            For Each field In inFields.FieldChoices
+            For Each field In olBO.FieldChoices
                 entry = New CheckListItem
                 entry.Name = field
                 entry.Value = field
