@@ -41,7 +41,7 @@ Public Class Cryptography
         End Get
     End Property
 
-    Private Shared ReadOnly Property PADDING_MODE() As CipherMode
+    Private Shared ReadOnly Property PADDING_MODE() As PaddingMode
         Get
             PADDING_MODE = GetInstance().GetSettingInt("BusinessObjects.CC.PaddingMode", False, PADDING_MODE_DEFAULT)
         End Get

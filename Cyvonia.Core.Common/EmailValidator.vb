@@ -21,7 +21,7 @@ Public Class EmailValidator
     Private strColCCTLD As Collections.Specialized.StringCollection
 
     ''' <summary>
-    ''' In the shown code this only serves as the lock object for loading the TLD lists.
+    ''' Serves only as the lock object for loading the TLD lists.
     ''' </summary>
     Private MXRecordCache As Hashtable
 
@@ -80,19 +80,19 @@ Public Class EmailValidator
 
                 ' Check for Yahoo mail
                 If String.Compare(emailParts(1), "yahoo.com", True) = 0 And ISPDomainsList.IndexOf("yahoo.com") > 0 Then
-                    smtpCases = IsValidYahooUserName(emailParts(0), config.reader.getinstance)
+                    smtpCases = IsValidYahooUserName(emailParts(0), Config.Reader.GetInstance)
 
                 ElseIf String.Compare(emailParts(1), "hotmail.com", True) = 0 And ISPDomainsList.IndexOf("hotmail.com") > 0 Then
-                    smtpCases = IsValidHotmailUserName(emailParts(0), config.reader.getinstance)
+                    smtpCases = IsValidHotmailUserName(emailParts(0), Config.Reader.GetInstance)
 
                 ElseIf String.Compare(emailParts(1), "aol.com", True) = 0 And ISPDomainsList.IndexOf("aol.com") > 0 Then
-                    smtpCases = IsValidAOLUserName(emailParts(0), config.reader.getinstance)
+                    smtpCases = IsValidAOLUserName(emailParts(0), Config.Reader.GetInstance)
 
                 ElseIf String.Compare(emailParts(1), "earthlink.net", True) = 0 And ISPDomainsList.IndexOf("earthlink.net") > 0 Then
-                    smtpCases = IsValidEarthLinkUserName(emailParts(0), config.reader.getinstance)
+                    smtpCases = IsValidEarthLinkUserName(emailParts(0), Config.Reader.GetInstance)
 
                 ElseIf String.Compare(emailParts(1), "msn.com", True) = 0 And ISPDomainsList.IndexOf("msn.com") > 0 Then
-                    smtpCases = IsValidMSNUserName(emailParts(0), config.reader.getinstance)
+                    smtpCases = IsValidMSNUserName(emailParts(0), Config.Reader.GetInstance)
                 End If
 
                 ' Implement more cases if required
@@ -141,7 +141,7 @@ Public Class EmailValidator
             userLen = Len(userPart)
             ' A user part that starts and ends with a double quote is accepted with no further
             ' character checks.
-            If InStr(userPart, Chr(34)) = 1 And (InStrRev(userPart, Chr(34)) = userLen) Then
+            If InStr(userPart, ControlChars.Quote) = 1 And (InStrRev(userPart, ControlChars.Quote) = userLen) Then
                 Return True ' The part is qouted
             End If
 
@@ -247,7 +247,7 @@ Public Class EmailValidator
     ''' <param name="userName"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function IsValidYahooUserName(ByVal userName As String, byval configRdr as reader) As EValidationStatus
+    Public Function IsValidYahooUserName(ByVal userName As String, ByVal configRdr As Reader) As EValidationStatus
         Dim strRegex As String
         ' Regex.IsMatch matches anywhere in the user name unless the configured pattern anchors
         ' itself with ^ and $. The same holds for the other provider checks.
@@ -258,7 +258,7 @@ Public Class EmailValidator
         Return EValidationStatus.InvalidYahoo
     End Function
 
-    Public Function IsValidHotmailUserName(ByVal userName As String, byval configRdr as reader) As EValidationStatus
+    Public Function IsValidHotmailUserName(ByVal userName As String, ByVal configRdr As Reader) As EValidationStatus
         Dim strRegex As String
 
         strRegex = configRdr.GetSetting("ListHygiene.ISPSpecificValidation.hotmailRegex", False)
@@ -267,7 +267,7 @@ Public Class EmailValidator
         End If
         Return EValidationStatus.InvalidHotmail
     End Function
-    Public Function IsValidMSNUserName(ByVal userName As String, byval configRdr as reader) As EValidationStatus
+    Public Function IsValidMSNUserName(ByVal userName As String, ByVal configRdr As Reader) As EValidationStatus
         Dim strRegex As String
 
         strRegex = configRdr.GetSetting("ListHygiene.ISPSpecificValidation.msnRegex", False)
@@ -277,7 +277,7 @@ Public Class EmailValidator
         Return EValidationStatus.InvalidMSN
     End Function
 
-    Public Function IsValidAOLUserName(ByVal userName As String, byval configRdr as reader) As EValidationStatus
+    Public Function IsValidAOLUserName(ByVal userName As String, ByVal configRdr As Reader) As EValidationStatus
         Dim strRegex As String
 
         strRegex = configRdr.GetSetting("ListHygiene.ISPSpecificValidation.aolRegex", False)
@@ -294,7 +294,7 @@ Public Class EmailValidator
     End Function
 
 
-    Public Function IsValidEarthLinkUserName(ByVal username As String, byval configRdr as reader) As EValidationStatus
+    Public Function IsValidEarthLinkUserName(ByVal username As String, ByVal configRdr As Reader) As EValidationStatus
         Dim strRegex As String
 
         strRegex = configRdr.GetSetting("ListHygiene.ISPSpecificValidation.earthlinkRegex", False)

@@ -171,7 +171,6 @@ Public Class Util
         Dim HashString() As Byte
         Dim HashByte As Byte
         Dim AsciiConvert As New ASCIIEncoding
-        Dim Counter As Integer
 
         HashString = Md5.ComputeHash(AsciiConvert.GetBytes(Source))
 

@@ -110,11 +110,11 @@ Imports System.Collections.Specialized
         Try
             If m_initialized Then Return True
 
-            Dim m_ar As AppSettingsReader = New AppSettingsReader
+            Dim appSettings As AppSettingsReader = New AppSettingsReader
 
-            m_configXSDFilePath = CStr(m_ar.GetValue("Config.ConfigXSDFilePath", GetType(System.String)))
-            m_globalConfigFilePath = CStr(m_ar.GetValue("Config.GlobalFilePath", GetType(System.String)))
-            m_machineConfigFilePath = CStr(m_ar.GetValue("Config.MachineFilePath", GetType(System.String)))
+            m_configXSDFilePath = CStr(appSettings.GetValue("Config.ConfigXSDFilePath", GetType(System.String)))
+            m_globalConfigFilePath = CStr(appSettings.GetValue("Config.GlobalFilePath", GetType(System.String)))
+            m_machineConfigFilePath = CStr(appSettings.GetValue("Config.MachineFilePath", GetType(System.String)))
 
             If m_globalConfigFilePath Is Nothing OrElse m_globalConfigFilePath = "" Then Throw New ArgumentException("Global Config File Path required")
             ' The machine path may be empty but not Nothing; the global path must be non-empty.
@@ -456,12 +456,12 @@ Imports System.Collections.Specialized
     ''' succeeds, so a bad edit leaves the last good settings in place.
     ''' </summary>
     Private Sub OnFileChanged(ByVal source As Object, ByVal e As FileSystemEventArgs)
-        Dim reader As New NameValueCollection
+        Dim newConfig As New NameValueCollection
 
-        If Construct(reader) Then
+        If Construct(newConfig) Then
             ' The old collection is left as it is for readers still using it.
             SyncLock (GetType(Reader))
-                m_theConfig = reader
+                m_theConfig = newConfig
             End SyncLock
         End If
 

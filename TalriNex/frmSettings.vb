@@ -159,7 +159,6 @@ Public Class frmSettings
     End Sub
     Private Sub LoadFields()
         Dim olBO As OutlookBO
-        Dim fields As ArrayList
         Dim field As String
         Dim entry As CheckListItem
         Dim n As Integer
