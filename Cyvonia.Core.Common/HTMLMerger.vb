@@ -24,11 +24,11 @@ Public Class HTMLMerger
         Dim strHTML As String = ""
 
         Try
-            Dim enocdeInFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputFileEncoding)
+            Dim encodeInFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputFileEncoding)
             Dim encodeOutFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(outEncoding)
 
             ' Read the input file
-            rdrInputFile = New IO.StreamReader(inputFilePath, enocdeInFile)
+            rdrInputFile = New IO.StreamReader(inputFilePath, encodeInFile)
             strHTML = rdrInputFile.ReadToEnd
             ' Closed before the output is opened, so outFilePath may name the same file; the
             ' second Close in Finally does nothing more.
@@ -87,11 +87,11 @@ Public Class HTMLMerger
         Dim strHTML As String = ""
 
         Try
-            Dim enocdeInFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputFileEncoding)
+            Dim encodeInFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputFileEncoding)
             Dim encodeOutFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(outEncoding)
 
             ' Read the input file
-            rdrInputFile = New IO.StreamReader(inputFilePath, enocdeInFile)
+            rdrInputFile = New IO.StreamReader(inputFilePath, encodeInFile)
             strHTML = rdrInputFile.ReadToEnd
             rdrInputFile.Close()
 
@@ -123,8 +123,8 @@ Public Class HTMLMerger
 
 
         Try
-            Dim enocdeInHTML As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputHTMLEncoding)
-            Dim enocdeInDataTable As System.Text.Encoding = System.Text.Encoding.GetEncoding(dataTblToMergeEncoding)
+            Dim encodeInHTML As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputHTMLEncoding)
+            Dim encodeInDataTable As System.Text.Encoding = System.Text.Encoding.GetEncoding(dataTblToMergeEncoding)
             Dim encodeOutHTML As System.Text.Encoding = System.Text.Encoding.GetEncoding(outEncoding)
 
             Dim strHTML As String
@@ -132,7 +132,7 @@ Public Class HTMLMerger
             ' trigger a conversion. Characters the output encoding cannot hold are replaced by its
             ' fallback; for example, "é" becomes "?" with us-ascii.
             If inputHTMLEncoding.ToUpper <> outEncoding.ToUpper Then
-                strHTML = encodeOutHTML.GetString(System.Text.Encoding.Convert(enocdeInHTML, encodeOutHTML, enocdeInHTML.GetBytes(inputHTML)))
+                strHTML = encodeOutHTML.GetString(System.Text.Encoding.Convert(encodeInHTML, encodeOutHTML, encodeInHTML.GetBytes(inputHTML)))
             Else
                 strHTML = inputHTML
             End If
@@ -150,7 +150,7 @@ Public Class HTMLMerger
                     If dataTblToMergeEncoding.ToUpper <> outEncoding.ToUpper Then
                         ' Values go through CStr, so numbers and dates are rendered with the
                         ' current culture.
-                        strValue = encodeOutHTML.GetString(System.Text.Encoding.Convert(enocdeInDataTable, encodeOutHTML, enocdeInDataTable.GetBytes(CStr(dataTblToMerge.Rows(0).Item(strColName)))))
+                        strValue = encodeOutHTML.GetString(System.Text.Encoding.Convert(encodeInDataTable, encodeOutHTML, encodeInDataTable.GetBytes(CStr(dataTblToMerge.Rows(0).Item(strColName)))))
                     Else
                         strValue = CStr(dataTblToMerge.Rows(0).Item(strColName))
                     End If
@@ -197,11 +197,11 @@ Public Class HTMLMerger
         Dim strHTML As String = ""
 
         Try
-            Dim enocdeInFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputFileEncoding)
+            Dim encodeInFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputFileEncoding)
             Dim encodeOutFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(outEncoding)
 
             ' Read the input file
-            rdrInputFile = New IO.StreamReader(inputFilePath, enocdeInFile)
+            rdrInputFile = New IO.StreamReader(inputFilePath, encodeInFile)
             strHTML = rdrInputFile.ReadToEnd
             rdrInputFile.Close()
 
@@ -252,11 +252,11 @@ Public Class HTMLMerger
         Dim strHTML As String = ""
 
         Try
-            Dim enocdeInFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputFileEncoding)
+            Dim encodeInFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputFileEncoding)
             Dim encodeOutFile As System.Text.Encoding = System.Text.Encoding.GetEncoding(outEncoding)
 
             ' Read the input file
-            rdrInputFile = New IO.StreamReader(inputFilePath, enocdeInFile)
+            rdrInputFile = New IO.StreamReader(inputFilePath, encodeInFile)
             strHTML = rdrInputFile.ReadToEnd
             rdrInputFile.Close()
 
@@ -287,13 +287,13 @@ Public Class HTMLMerger
 
 
         Try
-            Dim enocdeInHTML As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputHTMLEncoding)
-            Dim enocdeInDataTable As System.Text.Encoding = System.Text.Encoding.GetEncoding(sdToMergeEncoding)
+            Dim encodeInHTML As System.Text.Encoding = System.Text.Encoding.GetEncoding(inputHTMLEncoding)
+            Dim encodeInDictionary As System.Text.Encoding = System.Text.Encoding.GetEncoding(sdToMergeEncoding)
             Dim encodeOutHTML As System.Text.Encoding = System.Text.Encoding.GetEncoding(outEncoding)
 
             Dim strHTML As String
             If inputHTMLEncoding.ToUpper <> outEncoding.ToUpper Then
-                strHTML = encodeOutHTML.GetString(System.Text.Encoding.Convert(enocdeInHTML, encodeOutHTML, enocdeInHTML.GetBytes(inputHTML)))
+                strHTML = encodeOutHTML.GetString(System.Text.Encoding.Convert(encodeInHTML, encodeOutHTML, encodeInHTML.GetBytes(inputHTML)))
             Else
                 strHTML = inputHTML
             End If
@@ -316,7 +316,7 @@ Public Class HTMLMerger
                 If sdToMergeEncoding.ToUpper <> outEncoding.ToUpper Then
                     ' On this path a Nothing value makes GetBytes throw, so the whole merge falls
                     ' back to the unmerged input.
-                    strValue = encodeOutHTML.GetString(System.Text.Encoding.Convert(enocdeInDataTable, encodeOutHTML, enocdeInDataTable.GetBytes(sdToMerge.Item(arrKeys(i)))))
+                    strValue = encodeOutHTML.GetString(System.Text.Encoding.Convert(encodeInDictionary, encodeOutHTML, encodeInDictionary.GetBytes(sdToMerge.Item(arrKeys(i)))))
                 Else
                     strValue = sdToMerge.Item(arrKeys(i))
                 End If
